@@ -1,0 +1,4 @@
+Partial Public Class InteropUserControl
+    Inherits System.Windows.Forms.UserControl
+
+End Class

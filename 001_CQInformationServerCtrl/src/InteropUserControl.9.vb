@@ -1,0 +1,588 @@
+#Region "Imports"
+Imports System.Runtime.InteropServices
+Imports CQInformationServerCtrl.WLVEH
+Imports CQInformationServerCtrl.WLCAT
+Imports CQInformationServerCtrl.WLPART
+Imports Microsoft.Web.Services3.Design
+Imports Microsoft.Web.Services3.Security.Tokens
+Imports System.Data.SqlClient
+#End Region
+
+Partial Public Class InteropUserControl
+    Inherits System.Windows.Forms.UserControl
+
+#Region "Events..."
+#End Region
+
+#Region "Private Variables..."
+#End Region
+
+#Region "Controls..."
+#End Region
+
+#Region "Initialization..."
+
+#End Region
+    ''' <summary>
+    ''' Reads one grid row into a PartInvItem by fixed column index, so reordering grid columns
+    ''' breaks this mapping. Prices are not in column order: cost is 8, core 9, customer price 10
+    ''' and list price 11. If a cell read throws, the item is already created, so the caller gets a
+    ''' partly filled item rather than Nothing.
+    ''' </summary>
+    Public Function CreatePartItemFromGrid(ByVal i As Integer, Optional ByVal grd As DataGridView = Nothing) As PartInvItem ' instead of setting the global currentpart this allows you to get a part number from a specific grid
+        Dim RetPart As PartInvItem = Nothing
+        Try
+            If grd Is Nothing Then
+                grd = grdPV
+            End If
+            With grd
+                RetPart = New PartInvItem
+                RetPart.Info = .Rows(i).Cells(1).Value
+                RetPart.QTY = .Rows(i).Cells(2).Value
+                RetPart.Linecode = .Rows(i).Cells(3).Value
+                RetPart.Partnumber = .Rows(i).Cells(4).Value
+                RetPart.PartDescription = .Rows(i).Cells(5).Value
+                RetPart.Manufacturer = .Rows(i).Cells(6).Value
+                RetPart.CQListPrice = .Rows(i).Cells(7).Value
+                RetPart.ListPrice = .Rows(i).Cells(11).Value
+                RetPart.Cost = .Rows(i).Cells(8).Value
+                RetPart.Core = .Rows(i).Cells(9).Value
+                RetPart.CustPrice = .Rows(i).Cells(10).Value
+                RetPart.MyQOH = .Rows(i).Cells(12).Value
+                RetPart.StoreQty = .Rows(i).Cells(13).Value
+                RetPart.NetworkQty = .Rows(i).Cells(14).Value
+                RetPart.DCQty = .Rows(i).Cells(15).Value
+                RetPart.PerCarQty = .Rows(i).Cells(16).Value
+                RetPart.SalesClass = .Rows(i).Cells(17).Value
+                ' The part-number cell's Tag holds the part's image array, the same one the click
+                ' and mouse-move handlers read.
+                RetPart.ImageInfo = .Rows(i).Cells(4).Tag
+                RetPart.Status = PartInvItem.ePartStatus.ePartStatus_NONE
+            End With
+            Return RetPart
+        Catch ex As Exception
+            Return RetPart
+        Finally
+            ' The return value is taken before Finally runs, so clearing RetPart here does not
+            ' change what the caller receives.
+            RetPart = Nothing
+        End Try
+    End Function
+    Private Sub grdPV_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdPV.CellContentClick
+        Dim Part As WLPART.PartId = Nothing
+        Dim sPartNumber As String = ""
+        Dim Pinfo As WLPART.Information = Nothing
+        Dim sOEMHTML As String = ""
+        Dim pImage As WLPART.Image() = Nothing
+        Dim I As Integer = 0
+        Dim PURI As String = ""
+        Try
+            ' Clicks on the header row have a RowIndex of -1.
+            If e.RowIndex = -1 Then Exit Sub
+            With grdPV
+                Select Case e.ColumnIndex
+                    Case 0
+                        ' The part-number cell is selected first, then the clicked cell, so the
+                        ' clicked cell ends up as the last one selected.
+                        .Rows(e.RowIndex).Cells(4).Selected = True
+                        .Rows(e.RowIndex).Cells(e.ColumnIndex).Selected = True
+                    Case 1, 2, 3
+                        ' ignore
+                    Case 4
+                        If .Rows(e.RowIndex).Cells(e.ColumnIndex).Tag Is Nothing Then
+                            ' no images
+                            Exit Select
+                        End If
+                        pImage = .Rows(e.RowIndex).Cells(e.ColumnIndex).Tag
+                        ' The first image with a non-empty uri wins, and a Nothing uri counts as
+                        ' empty. With an empty array the loop does not run and the part-detail
+                        ' HTML is shown instead.
+                        For I = 0 To pImage.Length - 1
+                            PURI = IIf(pImage(I).uri Is Nothing, "", pImage(I).uri)
+                            If PURI <> String.Empty Then Exit For
+                        Next I
+                        If PURI <> String.Empty Then
+                            DisplayImage(PURI, "", "", True)
+                        Else
+                            DisplayImage("", BuildPartDetailHTML("Part Information", CreatePartItemFromGrid(e.RowIndex, Nothing)), "", True)
+                        End If
+                        Exit Sub
+                    Case Else
+                        Exit Sub
+                End Select
+            End With
+        Catch ex As Exception
+            DisplayErrorMessage(ex.Message.ToString)
+        End Try
+
+    End Sub
+    Private Sub TabPage2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabVehicle1.Click
+
+    End Sub
+    ''' <summary>
+    ''' Gets vehicle description only if from QuickLookup or Search. Does not apply to OE Search or manual
+    ''' </summary>
+    Private Sub InteropUserControl_GetVehicleDescriptionForDisplay(ByVal oDesc As WLVEH.Description) Handles Me.GetVehicleDescriptionForDisplay
+        Dim sCurrVehDesc As String = ""
+        Try
+            ' A Nothing description keeps the previous one and raises no event.
+            If Not (oDesc Is Nothing) Then
+                _oFSDescription = oDesc
+            Else
+                Exit Sub
+            End If
+            If (Not _oFSDescription Is Nothing) Then
+                With _oFSDescription
+                    ' Missing fields become empty but keep their separating space. For example,
+                    ' year "2010", make Nothing and model "Civic" give "2010  Civic".
+                    sCurrVehDesc = IIf(Not .year Is Nothing, .year, "")
+                    sCurrVehDesc = sCurrVehDesc & " " & IIf(Not .make Is Nothing, .make, "")
+                    sCurrVehDesc = sCurrVehDesc & " " & IIf(Not .model Is Nothing, .model, "")
+                    sCurrVehDesc = sCurrVehDesc & " " & IIf(Not .submodel Is Nothing, .submodel, "")
+
+                    ' The engine text is added only when an engineBase or engineConfig qualifier
+                    ' exists, and only from engineBase.
+                    If Not GetQualifierValue(WLVEH.ItemsChoiceType.engineBase) = "" Or Not GetQualifierValue(WLVEH.ItemsChoiceType.engineConfig) = "" Then
+                        If .engineBase Is Nothing Then
+                            sCurrVehDesc = sCurrVehDesc
+                        Else
+                            sCurrVehDesc = sCurrVehDesc & " " & ParseCompoundDescription(.engineBase)
+                        End If
+                    End If
+
+                    sCurrVehDesc = sCurrVehDesc & " " & IIf(Not .driveType Is Nothing, .driveType, "")
+                    sCurrVehDesc = sCurrVehDesc & " " & IIf(Not .fuelType Is Nothing, .fuelType, "")
+
+                End With
+            End If
+            _VehDescription = sCurrVehDesc
+            lblVehSelected.Text = sCurrVehDesc
+            ' The event is raised only on success; if anything above throws, the label still gets
+            ' the text built so far.
+            RaiseEvent VehicleDescChanged(sCurrVehDesc)
+        Catch ex As Exception
+            _VehDescription = sCurrVehDesc
+            lblVehSelected.Text = sCurrVehDesc
+        End Try
+    End Sub
+
+    Private Sub cmdSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
+        SearchClicked()
+    End Sub
+    Public Sub SearchClicked()
+        ' The empty-input message depends on the mode: part search and interchange ask for a part
+        ' number.
+        If Trim(txtSearch.Text) = String.Empty Then
+            If Not (MainMenuMode = eMainMenuMode.eMainMenuMode_SRCH_PART) And Not (MainMenuMode = eMainMenuMode.eMainMenuMode_INTER) Then
+                DisplayErrorMessage("Please specify search criteria.")
+            Else
+                DisplayErrorMessage("Please Enter Part Number.")
+
+            End If
+            Exit Sub
+        End If
+        ' Catalogue, labour and search modes need a complete vehicle first. Accessory, interchange
+        ' and part-number searches run without one.
+        Select Case MainMenuMode
+            Case eMainMenuMode.eMainMenuMode_CAT
+                If Not (VehicleOK(oACESAttr)) Then
+                    RaiseEvent MissingVehicleInfo(oACESAttr)
+                Else
+                    SearchCataloque(Trim(txtSearch.Text), True)
+                End If
+            Case eMainMenuMode.eMainMenuMode_ACC
+                ' allow users to search without vehicle selection
+                SearchCataloque(Trim(txtSearch.Text), True)
+            Case eMainMenuMode.eMainMenuMode_LAB
+                If Not (VehicleOK(oACESAttr)) Then
+                    RaiseEvent MissingVehicleInfo(oACESAttr)
+                Else
+                    SearchCataloque(Trim(txtSearch.Text), True)
+                End If
+            Case eMainMenuMode.eMainMenuMode_INTER
+                ' The second argument is True for interchange searches and False for plain
+                ' part-number searches.
+                SearchParts(Trim(txtSearch.Text), True, True)
+            Case eMainMenuMode.eMainMenuMode_SRCH
+                If Not (VehicleOK(oACESAttr)) Then
+                    RaiseEvent MissingVehicleInfo(oACESAttr)
+                Else
+                    SearchCataloque(Trim(txtSearch.Text), True)
+                End If
+            Case eMainMenuMode.eMainMenuMode_SRCH_PART
+                SearchParts(Trim(txtSearch.Text), False, True)
+        End Select
+    End Sub
+    Public Sub SearchCataloque(ByVal sSearch As String, Optional ByVal bDisplayMsg As Boolean = True)
+        Dim i As Integer
+        Dim ReturnObj As WLCAT.Category = New WLCAT.Category()
+        Dim searchTypes() As String
+        Dim nodeC As WLCAT.ItemType = New WLCAT.ItemType
+        i = 0
+        Dim oVehicle As WLPART.Vehicle
+        Dim oVehicleInfo As WLPART.Items
+        Dim sResults As String = ""
+        oVehicle = New WLPART.Vehicle
+        oVehicleInfo = Nothing
+        Dim rowi As Integer = 0
+        Dim blIsUserCategory As Boolean = False
+        Try
+
+            ' When bDisplayMsg is False, an empty search is not rejected and is sent as it is.
+            If bDisplayMsg AndAlso Trim(sSearch) = String.Empty Then
+                DisplayErrorMessage("Please specify search criteria.")
+                Exit Sub
+            End If
+            ' Keeps the search box showing the text that was searched when this is called from
+            ' code rather than from the box.
+            If txtSearch.Visible Then
+                If txtSearch.Text.Length = 0 Or sSearch <> txtSearch.Text Then
+                    txtSearch.Text = sSearch
+                End If
+            End If
+            Select Case _PartsDisplayView
+                Case ePartsDisplayView.ePartsDisplayView_GridView
+                    grdPV.Rows.Clear()
+                Case ePartsDisplayView.ePartsDisplayView_TreeView
+                    tvwPartsViewDet.Nodes.Clear()
+            End Select
+
+            grdLab.Rows.Clear()
+
+            ' each time a search is executed set it to the category of the search criteria
+            SetReqItemTypeType(eCatAction.eCatAction_Search_CAT)
+            ' Credentials and policy are applied before every request on oCatS.
+            oCatS.SetClientCredential(Of UsernameToken)(UT1)
+            oCatS.SetPolicy(oPolicy)
+            ReDim searchTypes(0)
+            searchTypes(0) = sSearch
+
+            ' The search is asynchronous, and StartProgress below shows a modal dialog. This
+            ' method waits there until oFrm is closed, and only then reads _oCatRes.
+            oCatS.searchItemTypesAsync(searchTypes, _ReqItemTypeType)
+
+            StartProgress("In Progress. Please wait...")
+            lblCatInfoSel.Text = "Category"
+            ' An empty labour caption falls back to "Labour Category".
+            lblLaborSel.Text = IIf(_LaborString_US_CAN = String.Empty, "Labour Category", _LaborString_US_CAN)
+            Me.tvwCat.Nodes.Clear()
+
+            Me.tvwLab.Nodes.Clear()
+            InitializeDC()
+            ' Results of type A go to the category tree and type L to the labour tree; any other
+            ' type is dropped.
+            If Not _oCatRes Is Nothing Then
+                For i = 0 To _oCatRes.Length - 1
+                    If _oCatRes(i).type = WLCAT.ItemTypeType.A Then
+                        ' new category
+                        AddNode(tvwCat, Nothing, _oCatRes(i).id.ToString, _oCatRes(i).description, _oCatRes(i), Nothing)
+                    ElseIf _oCatRes(i).type = WLCAT.ItemTypeType.L Then
+                        AddNode(tvwLab, Nothing, _oCatRes(i).id.ToString, _oCatRes(i).description, _oCatRes(i), Nothing)
+                    End If
+                Next
+                If tvwCat.Nodes.Count > 0 Then
+                    tvwCat.Nodes(0).Expand()
+                End If
+                If tvwLab.Nodes.Count > 0 Then
+                    tvwLab.Nodes(0).Expand()
+                End If
+            End If
+        Catch ex As Exception
+            DisplayErrorMessage(ex.Message.ToString)
+        Finally
+
+        End Try
+
+    End Sub
+    Public Sub InitializeDC()
+        InitializePartsGrid()
+        InitializeLabourGrid()
+    End Sub
+
+    Private Sub tvwCat_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
+
+    End Sub
+    ''' <summary>
+    ''' Inventory rows are keyed as line code, "^", then part number; for example "ABC" and "123"
+    ''' give "ABC^123". Only qoh and salesclass are filled in. If no row matches, the ByRef values
+    ''' stay unchanged. On any error they become "0", "" and "0".
+    ''' </summary>
+    Private Sub GetInventoryItemIfo(ByVal Part_Num As String, ByVal Line_Code As String, ByRef nInv_Qoh As String, ByRef sInv_SC As String, ByRef nInv_CustPrice As String)
+        ' get information from inventory table
+
+        Try
+            Dim oSupId As Long
+            Using oConnection As New SqlConnection(_connectionString)
+
+                oConnection.Open()
+                Dim oCommand As SqlCommand = New SqlCommand("SELECT * FROM inventory WHERE partnum=@partnum", oConnection)
+                oCommand.Parameters.Add(New SqlParameter("@partnum", Line_Code & "^" & Part_Num))
+                ' SingleRow means only the first matching row is read.
+                Dim myDataReader As SqlDataReader = oCommand.ExecuteReader(CommandBehavior.SingleRow)
+                If myDataReader.HasRows Then
+                    myDataReader.Read()
+                    nInv_Qoh = myDataReader("qoh").ToString
+                    sInv_SC = myDataReader("salesclass").ToString
+                    oSupId = myDataReader("supid").ToString
+                End If
+                oConnection.Close()
+            End Using
+        Catch ex As Exception
+            nInv_Qoh = 0
+            sInv_SC = ""
+            nInv_CustPrice = 0
+        End Try
+    End Sub
+
+    Private Sub grdPV_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdPV.CellEndEdit
+        ' validate the quantity part
+        If e.ColumnIndex = 2 Then
+            If Not IsNumeric(grdPV.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
+                grdPV.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "1"
+
+            End If
+        End If
+    End Sub
+
+    Private Sub grdPV_CellLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdPV.CellLeave
+    End Sub
+
+    Private Sub grdPV_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles grdPV.CellMouseUp
+        ' Menu items are disabled on every mouse-up and re-enabled below only for a right-click on
+        ' a real cell.
+        DisableContextMenuItems()
+        If e.Button = Windows.Forms.MouseButtons.Right And grdPV.Rows.Count > 0 And e.RowIndex >= 0 And e.ColumnIndex >= 0 Then
+            grdPV.Rows(e.RowIndex).Cells(e.ColumnIndex).ContextMenuStrip = Me.ctnMenu
+            grdPV.Rows(e.RowIndex).Cells(4).Selected = True
+            grdPV.Rows(e.RowIndex).Cells(e.ColumnIndex).Selected = True
+            Me.MenuItemAddLabourToRO.Text = "Place Selected " & _LaborString_US_CAN & " On RO"
+            ' Buttons follow the quantity on hand in column 12; Val turns a non-numeric value into
+            ' 0.
+            EnableDisableCatUIButtons(Val(grdPV.Rows(e.RowIndex).Cells(12).Value))
+
+            Dim dgv As DataGridView = CType(sender, DataGridView)
+            Dim p As System.Drawing.Point = dgv.PointToClient(Control.MousePosition)
+            grdPV.Rows(e.RowIndex).Cells(e.ColumnIndex).ContextMenuStrip.Show(grdPV, p.X, p.Y)
+        End If
+    End Sub
+
+    Private Sub grdPV_ColumnDisplayIndexChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles grdPV.ColumnDisplayIndexChanged
+        ' InitGrid suppresses saving the layout while the grid is being built.
+        If InitGrid Then Exit Sub
+        SetPartsViewColumnDisplayIndex()
+    End Sub
+    Private Sub grdPV_ColumnWidthChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles grdPV.ColumnWidthChanged
+        If InitGrid Then Exit Sub
+
+        ' allow user to turn on the column width changed event
+        ' PRESERVECOLWIDTH  is a setting in the user settings
+        If Not My.Settings.PRESERVECOLWIDTH Then
+            Exit Sub
+        End If
+        SetPartsViewColumnWidth()
+        My.Settings.Save()
+
+    End Sub
+
+    Private Sub grdPV_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles grdPV.DataError
+    End Sub
+
+    Private Sub grdPV_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdPV.MouseDoubleClick
+        ' toggle the check box on and off based on double-click rather than single click
+        Dim HTI As DataGridView.HitTestInfo = grdPV.HitTest(e.X, e.Y)
+        ' Header clicks and read-only check cells are ignored.
+        If HTI.RowIndex = -1 Then Exit Sub
+        If grdPV.Rows(HTI.RowIndex).Cells(0).ReadOnly Then Exit Sub
+
+        ' Flips the check value; the cell is expected to hold a Boolean.
+        grdPV.Rows(HTI.RowIndex).Cells(0).Value = Not grdPV.Rows(HTI.RowIndex).Cells(0).Value
+    End Sub
+
+    Private Sub grdPV_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdPV.MouseMove
+        Dim p As DataGridView.HitTestInfo = grdPV.HitTest(e.X, e.Y)
+        If p.RowIndex = -1 Then Exit Sub
+        With grdPV
+            Select Case p.ColumnIndex
+                Case 4
+                    If grdPV.Rows(p.RowIndex).Cells(p.ColumnIndex).Tag IsNot Nothing Then
+                        grdPV.Cursor = Cursors.Hand
+                    Else
+                        grdPV.Cursor = Cursors.Default
+                    End If
+                ' Stock tooltips are built on hover from the Information object in the cell's Tag:
+                ' column 13 is store (ss), 14 network (sn) and 15 DC (dc). TryCast gives Nothing
+                ' when the Tag holds something else. The cursor is left as it is in these columns.
+                Case 13
+                    grdPV.Rows(p.RowIndex).Cells(13).ToolTipText = SetLocationPer(WLPART.LocationType.ss, TryCast(grdPV.Rows(p.RowIndex).Cells(13).Tag, WLPART.Information))
+                Case 14
+                    grdPV.Rows(p.RowIndex).Cells(14).ToolTipText = SetLocationPer(WLPART.LocationType.sn, TryCast(grdPV.Rows(p.RowIndex).Cells(14).Tag, WLPART.Information))
+                Case 15
+                    grdPV.Rows(p.RowIndex).Cells(15).ToolTipText = SetLocationPer(WLPART.LocationType.dc, TryCast(grdPV.Rows(p.RowIndex).Cells(15).Tag, WLPART.Information))
+                Case Else
+                    grdPV.Cursor = Cursors.Default
+            End Select
+        End With
+
+
+    End Sub
+
+    Private Sub tvwLab_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvwLab.AfterSelect
+    End Sub
+
+    Public Sub ActivateCategoryTab(ByVal bShowTab As Boolean)
+        ' Activate Catagory Tab
+        Try
+            Me.grbPanel1.Visible = True
+            Me.lblCatInfoSel.Visible = True
+            lblPartsSearchNote.Visible = False
+            lblPartsSearchNoteInterch.Visible = False
+            Me.tvwCat.Visible = True
+
+            ' A splitter collapsed to 0 by ActivatePartSearch is reopened to 100, except in the
+            ' part-search modes.
+            If SplitContainerCat.SplitterDistance = 0 Then
+                If Not (MainMenuMode = eMainMenuMode.eMainMenuMode_SRCH_PART) And Not (MainMenuMode = eMainMenuMode.eMainMenuMode_INTER) Then SplitContainerCat.SplitterDistance = 100
+            End If
+            ' Accessory mode does not need a vehicle.
+            If (Not MainMenuMode = eMainMenuMode.eMainMenuMode_ACC) Then
+                If Not VehicleOK(oACESAttr) Then
+                    RaiseEvent MissingVehicleInfo(oACESAttr)
+                    Exit Sub
+                End If
+            End If
+            If (Not _OperationMode = eOperationMode.opMod_Detail) And Not (MainMenuMode = eMainMenuMode.eMainMenuMode_SRCH_PART) And Not (MainMenuMode = eMainMenuMode.eMainMenuMode_INTER) Then
+                ' load the categories if needed
+                If tvwCat.Nodes.Count = 0 Then
+                    ClearItems(True)
+
+                    ' The request type must be set before loading, matching accessory or
+                    ' catalogue.
+                    If MainMenuMode = eMainMenuMode.eMainMenuMode_ACC Then
+                        SetReqItemTypeType(eCatAction.eCatAction_Accessories)
+
+                        LoadMasterCategories(eCatAction.eCatAction_Accessories)
+
+                    Else
+                        SetReqItemTypeType(eCatAction.eCatAction_Catalog)
+                        LoadMasterCategories(eCatAction.eCatAction_Catalog)
+                    End If
+                ElseIf tvwCat.SelectedNode IsNot Nothing Then
+                    CategoryNodeClick(tvwCat.SelectedNode)
+                End If
+
+            End If
+            ' show the tab
+            If bShowTab Then
+                RaiseEvent ShowHideTab(TabCategory)
+            End If
+        Catch ex As Exception
+            DisplayErrorMessage(ex.Message.ToString)
+        End Try
+    End Sub
+    Public Sub ActivatePartSearch(ByVal bShowTab As Boolean)
+        Try
+            If MainMenuMode = eMainMenuMode.eMainMenuMode_SRCH_PART Then
+                Me.tvwCat.Visible = False
+                lblPartsSearchNoteInterch.Visible = False
+                lblCatInfoSel.Text = "Search Part Numbers"
+
+                lblPartsSearchNote.Left = 6
+                lblPartsSearchNote.Top = 10
+
+                lblPartsSearchNote.Visible = True
+            Else
+                Me.tvwCat.Visible = False
+                lblPartsSearchNote.Visible = False
+                lblCatInfoSel.Text = "Search Interchange OEM/Aftermarket Part Numbers"
+                lblPartsSearchNoteInterch.Left = 6
+                lblPartsSearchNoteInterch.Top = 10
+
+                lblPartsSearchNoteInterch.Visible = True
+            End If
+
+            tvwPartsViewDet.Nodes.Clear()
+            InitializeDC()
+            Me.SplitContainerCat.Panel1MinSize = 100
+            Me.SplitContainerCat.SplitterDistance = 0
+            tvwCat.Nodes.Clear()
+            Me.tvwCat.Visible = False
+            txtSearch.Focus()
+            ' show the tab
+            If bShowTab Then
+                RaiseEvent ShowHideTab(TabCategory)
+            End If
+        Catch ex As Exception
+            DisplayErrorMessage(ex.Message.ToString)
+        End Try
+    End Sub
+
+    Public Sub ActivateLabourTab(ByVal bShowTab As Boolean)
+        ' Activate Labour Tab
+        Try
+            If Not MainMenuMode = eMainMenuMode.eMainMenuMode_ACC Then
+                If Not VehicleOK(oACESAttr) Then
+                    RaiseEvent MissingVehicleInfo(oACESAttr)
+                    Exit Sub
+                End If
+            End If
+
+            ' load the categories if needed
+            If tvwLab.Nodes.Count = 0 Then
+                ClearItems(True)
+                LoadLabourCategories()
+            End If
+            If bShowTab Then
+                RaiseEvent ShowHideTab(TabLabour)
+            End If
+        Catch ex As Exception
+            DisplayErrorMessage(ex.Message.ToString)
+        End Try
+    End Sub
+
+    Private Sub tabMain_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tabMain.SelectedIndexChanged
+
+    End Sub
+
+    Private Sub grdLab_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles grdLab.CellBeginEdit
+        ' Only column 0 of the labour grid can be edited.
+        If Not e.ColumnIndex = 0 Then
+            e.Cancel = True
+        End If
+    End Sub
+#Region "Progress Form..."
+
+
+    ''' <summary>
+    ''' Shows a modal progress box; ShowDialog blocks the caller until oFrm is closed elsewhere.
+    ''' </summary>
+    Public Sub StartProgress(Optional ByVal sMsg As String = "In Progress. Please wait...")
+        Dim lbl As New Label
+        Try
+            oFrm = New Form
+            With oFrm
+                .Width = 220
+                .Height = 100
+                .MaximizeBox = False
+                .SizeGripStyle = Windows.Forms.SizeGripStyle.Hide
+                .StartPosition = FormStartPosition.CenterParent
+                .FormBorderStyle = FormBorderStyle.FixedSingle
+                .Text = "Request In Progress..."
+                lbl.Name = "Status"
+                lbl.Font = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
+                lbl.Text = sMsg
+                .Controls.Add(lbl)
+                lbl.Left = 30
+                ' With Height 100 the label sits at 25.
+                lbl.Top = .Height / 2 - 25
+                lbl.Width = .Width
+            End With
+
+            oFrm.ShowDialog()
+        Catch ex As Exception
+            MsgBox(ex.Message.ToString)
+        End Try
+    End Sub
+#End Region
+
+
+End Class
