@@ -480,6 +480,24 @@ Partial Public Class InteropUserControl
         End If
         Return bVehException
     End Function
+    ''' <summary>
+    ''' Queues an attribute the service reported missing, once; the attribute name is its key.
+    ''' </summary>
+    Friend Sub AddToMissingVehQualCol(ByVal oVehQualAttr As WLVEH.ACESAttribute)
+        If _ColMissingVehQual Is Nothing Then _ColMissingVehQual = New Collection
+        If Not _ColMissingVehQual.Contains(oVehQualAttr.ToString) Then
+            _ColMissingVehQual.Add(oVehQualAttr, oVehQualAttr.ToString)
+        End If
+    End Sub
+    ''' <summary>
+    ''' Drops an attribute from the queue once the user has given it.
+    ''' </summary>
+    Private Sub RemoveFromMissingVehQualCol(ByVal oVehQualAttr As WLVEH.ACESAttribute)
+        If _ColMissingVehQual Is Nothing Then Exit Sub
+        If _ColMissingVehQual.Contains(oVehQualAttr.ToString) Then
+            _ColMissingVehQual.Remove(oVehQualAttr.ToString)
+        End If
+    End Sub
 
 
     '******************************************************************************

@@ -176,6 +176,15 @@ Partial Public Class InteropUserControl
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Builds grdVehInfo's columns once. setVehInfoTab runs for every diagram item of a response,
+    ''' so the rows already shown must stay.
+    ''' </summary>
+    Private Sub InitializeVehInfoGrid()
+        If grdVehInfo.Columns.Count > 0 Then Exit Sub
+        AddGridColumns(grdVehInfo, GetType(eGrdVehInfo), New String() {"Description", "Note"}, False)
+    End Sub
+
 #End Region
 
 #Region "Order Tab Functions"
@@ -412,6 +421,13 @@ Partial Public Class InteropUserControl
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Rebuilds grdOrder in the parts layout, which also empties it for a new order.
+    ''' </summary>
+    Private Sub InitializeOrderGrid()
+        AddPartsGridColumns(grdOrder)
+    End Sub
+
     Private Sub cmdDismissOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDismissOrder.Click
         ' Dismissing resets with the default, which also drops the part items set.
         If MsgBox("Dismiss current parts order?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "Desmiss Order") = MsgBoxResult.Yes Then
@@ -539,6 +555,26 @@ Partial Public Class InteropUserControl
         End Select
     End Sub
 
+    ''' <summary>
+    ''' Keeps chkCustomExportList's checks in CUSTOMEXPORT as "True"/"False", one per item in list
+    ''' order, the positions GetCustomExportInfo reads. Saving to disk is left to the caller.
+    ''' </summary>
+    Friend Sub SetPartsCustomExport()
+        Dim oExport As New System.Collections.Specialized.StringCollection
+        For i As Integer = 0 To chkCustomExportList.Items.Count - 1
+            oExport.Add(chkCustomExportList.GetItemChecked(i).ToString)
+        Next
+        My.Settings.CUSTOMEXPORT = oExport
+    End Sub
+
+    ''' <summary>
+    ''' Checks chkCustomExportList's items from CUSTOMEXPORT. Entries beyond the list are ignored.
+    ''' </summary>
+    Friend Sub GetPartsCustomExport()
+        For i As Integer = 0 To Math.Min(My.Settings.CUSTOMEXPORT.Count, chkCustomExportList.Items.Count) - 1
+            chkCustomExportList.SetItemChecked(i, My.Settings.CUSTOMEXPORT(i) = True)
+        Next
+    End Sub
 
     Private Function GetCustomExportInfo(ByVal oPartItem As PartInvItem) As String
         Dim sInfoBuffer As String = ""

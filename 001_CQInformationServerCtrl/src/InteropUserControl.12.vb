@@ -494,4 +494,55 @@ Partial Public Class InteropUserControl
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Fills the qualifier labels from a vehicle: the Tag gets the vehicle's id, the text the
+    ''' matching field of the last vehicle description (the id when the description has none).
+    ''' Only oVehQ is filled when given; aspiration (the default) stands for all labels.
+    ''' </summary>
+    Private Sub GetVehCredentials(ByVal oVeh As CQInformationServerCtrl.WLVEH.Vehicle, Optional ByVal oVehQ As CQInformationServerCtrl.WLVEH.ItemsChoiceType = WLVEH.ItemsChoiceType.aspiration)
+        Dim sId As String
+        Dim sName As String
+        Try
+            If IfVehicleIsNothing(oVeh) Then Exit Sub
+            For Each oQ As WLVEH.ItemsChoiceType In New WLVEH.ItemsChoiceType() {WLVEH.ItemsChoiceType.year, WLVEH.ItemsChoiceType.make, WLVEH.ItemsChoiceType.model, _
+                    WLVEH.ItemsChoiceType.submodel, WLVEH.ItemsChoiceType.engineBase, WLVEH.ItemsChoiceType.driveType, WLVEH.ItemsChoiceType.fuelType}
+                If oVehQ <> WLVEH.ItemsChoiceType.aspiration And oVehQ <> oQ Then Continue For
+                sId = GetQualifierValueFrom(oQ, oVeh)
+                If sId = "" Then Continue For
+                ' The engine base description is compound; the other fields are plain text.
+                If oQ = WLVEH.ItemsChoiceType.engineBase Then
+                    sName = If(_oFSDescription Is Nothing OrElse _oFSDescription.engineBase Is Nothing, "", ParseCompoundDescription(_oFSDescription.engineBase))
+                Else
+                    sName = GetQualifierValueByName(_oFSDescription, oQ.ToString)
+                End If
+                If sName = "" Then sName = sId
+                SetVehQuailifier(oQ, sName, sId)
+            Next
+        Catch ex As System.Exception
+            DisplayErrorMessage(ex.Message.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Shows the value the user picked for a qualifier (text and id Tag of its label) and takes the
+    ''' qualifier out of the missing-qualifier queue. With bReset the labels from this level on are
+    ''' cleared first.
+    ''' </summary>
+    Private Sub SetUIVehCredentials(ByVal bReset As Boolean, ByVal oVehQ As CQInformationServerCtrl.WLVEH.ItemsChoiceType, ByVal vQName As String, ByVal vItemId As String)
+        If bReset Then ResetQualifiersControls(GetAttributeByName(oVehQ.ToString))
+        SetVehQuailifier(oVehQ, vQName, vItemId)
+        RemoveFromMissingVehQualCol(GetAttributeByName(oVehQ.ToString))
+    End Sub
+
+    ''' <summary>
+    ''' Adds year, make, model and submodel back to _oVehicle from the Tags of the labels that show
+    ''' a value, as UserSelectedQualifier does for the levels above the one picked.
+    ''' </summary>
+    Private Sub AddYMMAttributes()
+        If Me.lblYr.Text.Length > 0 Then AddVehicleQualifier(WLVEH.ItemsChoiceType.year, Me.lblYr.Tag, _oVehicle)
+        If Me.lblMk.Text.Length > 0 Then AddVehicleQualifier(WLVEH.ItemsChoiceType.make, Me.lblMk.Tag, _oVehicle)
+        If Me.lblMd.Text.Length > 0 Then AddVehicleQualifier(WLVEH.ItemsChoiceType.model, Me.lblMd.Tag, _oVehicle)
+        If Me.lblSubMd.Text.Length > 0 Then AddVehicleQualifier(WLVEH.ItemsChoiceType.submodel, Me.lblSubMd.Tag, _oVehicle)
+    End Sub
+
 End Class

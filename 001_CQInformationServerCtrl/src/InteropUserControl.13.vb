@@ -284,6 +284,43 @@ ProcCopyVehItems:
         oToVeh.ItemsElementName = oFromVeh.ItemsElementName
     End Sub
 
+    ''' <summary>
+    ''' Appends one qualifier (element name and value at the same index) to the vehicle, creating
+    ''' the vehicle if there is none. An empty value is no qualifier and is not added. New arrays
+    ''' are built, so a vehicle sharing the old arrays keeps them as they were.
+    ''' </summary>
+    Friend Sub AddVehicleQualifier(ByVal oVehQ As WLVEH.ItemsChoiceType, ByVal sValue As String, ByRef oVeh As WLVEH.Vehicle)
+        Dim n As Integer = 0
+        If sValue = "" Then Exit Sub
+        If oVeh Is Nothing Then oVeh = New WLVEH.Vehicle
+        If Not oVeh.Items Is Nothing Then n = oVeh.Items.Length
+        ReDim Preserve oVeh.Items(n)
+        ReDim Preserve oVeh.ItemsElementName(n)
+        oVeh.Items(n) = sValue
+        oVeh.ItemsElementName(n) = oVehQ
+    End Sub
+
+    ''' <summary>
+    ''' With bAll True every qualifier of the vehicle is removed, whatever oVehQ is; otherwise only
+    ''' the entries of oVehQ. New arrays are built, as in AddVehicleQualifier.
+    ''' </summary>
+    Friend Sub ClearVehicleItem(ByVal bAll As Boolean, ByVal oVehQ As WLVEH.ItemsChoiceType, ByRef oVeh As WLVEH.Vehicle)
+        Dim i As Integer = 0
+        Dim oItems As New List(Of String)
+        Dim oNames As New List(Of WLVEH.ItemsChoiceType)
+        If oVeh Is Nothing Then Exit Sub
+        If Not bAll And Not oVeh.Items Is Nothing Then
+            For i = 0 To oVeh.Items.Length - 1
+                If oVeh.ItemsElementName(i) <> oVehQ Then
+                    oItems.Add(oVeh.Items(i))
+                    oNames.Add(oVeh.ItemsElementName(i))
+                End If
+            Next i
+        End If
+        oVeh.Items = oItems.ToArray
+        oVeh.ItemsElementName = oNames.ToArray
+    End Sub
+
 #End Region
 
 End Class

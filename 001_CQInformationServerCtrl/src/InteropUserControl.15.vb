@@ -61,6 +61,12 @@ Partial Public Class InteropUserControl
         End Select
     End Sub
 
+    ''' <summary>
+    ''' Nodes whose check box RemoveNodeCheckbox took away stay unchecked, by click or by code.
+    ''' </summary>
+    Private Sub tvwPartsViewDet_BeforeCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles tvwPartsViewDet.BeforeCheck
+        If e.Node.StateImageIndex = eNodeState.eNoCheckBox Then e.Cancel = True
+    End Sub
 
     Private Sub tvwPartsViewDet_AfterCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvwPartsViewDet.AfterCheck
         Dim oPartItem As PartInvItem = Nothing

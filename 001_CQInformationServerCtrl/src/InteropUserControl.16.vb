@@ -158,6 +158,14 @@ Partial Public Class InteropUserControl
     End Enum
 
     ''' <summary>
+    ''' State of a node's check box, kept in the node's StateImageIndex. 0 is the state image that
+    ''' shows no check box.
+    ''' </summary>
+    Private Enum eNodeState As Integer
+        eNoCheckBox = 0
+    End Enum
+
+    ''' <summary>
     ''' No member is 0, so an eRegion variable that was never assigned holds 0 and matches neither
     ''' region.
     ''' </summary>

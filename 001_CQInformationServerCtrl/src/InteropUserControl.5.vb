@@ -465,6 +465,56 @@ Partial Public Class InteropUserControl
     End Function
 
     ''' <summary>
+    ''' Lists the values of one attribute for the current vehicle in lstVehQualifiers (text =
+    ''' description, Tag = id) and puts the matching ItemsChoiceType in lblSelectQualifier.Tag, so
+    ''' the user picks the next value on the Vehicle tab. The label of this level and the ones after
+    ''' it are cleared; a value whose description or id equals VehToSet fills its label at once.
+    ''' </summary>
+    Public Sub FindVehileByACESAttribute(ByVal oVehQualAttr As WLVEH.ACESAttribute, Optional ByVal VehToSet As String = "")
+        Dim i As Integer = 0
+        Dim oQual As WLVEH.ItemsChoiceType
+        Dim sDesc As String
+        Dim sId As String
+
+        Try
+            oQual = GetVehItemChoiceByAttributeName(oVehQualAttr.ToString)
+            ResetQualifiersControls(oVehQualAttr)
+            lstVehQualifiers.Items.Clear()
+            lblSelectQualifier.Text = "Select " & oVehQualAttr.ToString
+            lblSelectQualifier.Tag = oQual
+
+            _oVehicleACESOptions = Nothing
+            oVehS.SetClientCredential(Of UsernameToken)(UT1)
+            oVehS.SetPolicy(oPolicy)
+            oVehS.findVehicleAsync(_oVehicle, oVehQualAttr)
+            StartProgress("In Progress. Please wait...")
+
+            ' A failed call leaves no options; options of another attribute come from a request
+            ' made meanwhile (a missing-info event raised by the failure) and are already listed.
+            If _oVehicleACESOptions Is Nothing OrElse _oVehicleACESOptions.Items Is Nothing Then Exit Sub
+            If _oVehicleACESOptions.attribute <> oVehQualAttr Then Exit Sub
+
+            For i = 0 To _oVehicleACESOptions.Items.Length - 1
+                If TypeOf _oVehicleACESOptions.Items(i) Is WLVEH.ACESCompoundOption Then
+                    sDesc = ParseCompoundDescription(TryCast(_oVehicleACESOptions.Items(i), WLVEH.ACESCompoundOption).description)
+                    sId = TryCast(_oVehicleACESOptions.Items(i), WLVEH.ACESCompoundOption).id
+                Else
+                    sDesc = TryCast(_oVehicleACESOptions.Items(i), WLVEH.ACESSimpleOption).description
+                    sId = TryCast(_oVehicleACESOptions.Items(i), WLVEH.ACESSimpleOption).id
+                End If
+                lstVehQualifiers.Items.Add(sDesc).Tag = sId
+                If VehToSet <> "" And (VehToSet = sDesc Or VehToSet = sId) Then
+                    SetVehQuailifier(oQual, sDesc, sId)
+                End If
+            Next i
+
+        Catch ex As Exception
+            DisplayErrorMessage(ex.Message.ToString)
+        End Try
+
+    End Sub
+
+    ''' <summary>
     ''' Returns the index within the parent's collection, or within the tree's root collection when
     ''' there is no parent. If adding fails, it shows the message and returns 0.
     ''' </summary>
@@ -757,6 +807,48 @@ Partial Public Class InteropUserControl
             End If
         Next i
         GetQualifierValueFrom = result
+    End Function
+    ''' <summary>
+    ''' True when the vehicle holds no qualifier at all.
+    ''' </summary>
+    Friend Function IfVehicleIsNothing(ByVal oVeh As WLVEH.Vehicle) As Boolean
+        Return oVeh Is Nothing OrElse oVeh.Items Is Nothing OrElse oVeh.Items.Length = 0
+    End Function
+    ''' <summary>
+    ''' True when _oVehicle is complete: a vehicle config, or a vehicle id or year, make, model and
+    ''' submodel, together with an engine base or config, and every attribute the service reported
+    ''' missing (_ColMissingVehQual). Otherwise oMissingAttr gets the first attribute still missing,
+    ''' in that order, for the caller to raise MissingVehicleInfo with.
+    ''' </summary>
+    Friend Function VehicleOK(ByRef oMissingAttr As WLVEH.ACESAttribute) As Boolean
+        Dim oAttr As Object
+        If IfVehicleIsNothing(_oVehicle) Then
+            oMissingAttr = WLVEH.ACESAttribute.year
+            Return False
+        End If
+        If Not QualifierExist(WLVEH.ItemsChoiceType.vehicleConfig) Then
+            If Not QualifierExist(WLVEH.ItemsChoiceType.vehicle) Then
+                For Each oAttr In New WLVEH.ACESAttribute() {WLVEH.ACESAttribute.year, WLVEH.ACESAttribute.make, WLVEH.ACESAttribute.model, WLVEH.ACESAttribute.submodel}
+                    If Not QualifierExist(GetVehItemChoiceByAttributeName(oAttr.ToString)) Then
+                        oMissingAttr = oAttr
+                        Return False
+                    End If
+                Next
+            End If
+            If Not QualifierExist(WLVEH.ItemsChoiceType.engineBase) And Not QualifierExist(WLVEH.ItemsChoiceType.engineConfig) Then
+                oMissingAttr = WLVEH.ACESAttribute.engineBase
+                Return False
+            End If
+        End If
+        If Not _ColMissingVehQual Is Nothing Then
+            For Each oAttr In _ColMissingVehQual
+                If Not QualifierExist(GetVehItemChoiceByAttributeName(oAttr.ToString)) Then
+                    oMissingAttr = oAttr
+                    Return False
+                End If
+            Next
+        End If
+        Return True
     End Function
     'After Search Reset qualifiers depending on restriction
     Public Sub ResetControls(ByVal oVehQualAttr As WLVEH.ACESAttribute)

@@ -155,7 +155,7 @@ Partial Public Class InteropUserControl
                     ' An item-type node cannot be queried without a vehicle. Body type is the
                     ' attribute reported as missing in that case.
                     If IfVehicleIsNothing(_oVehicle) Then
-                        RaiseEvent MissingVehicleInfo(WLVEH.ACESAttribute.eBodyType)
+                        RaiseEvent MissingVehicleInfo(WLVEH.ACESAttribute.bodyType)
                         Exit Sub
                     End If
 
@@ -232,6 +232,54 @@ Partial Public Class InteropUserControl
     Private Sub tvwCat_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles tvwCat.NodeMouseClick
 
         CategoryNodeClick(e.Node)
+    End Sub
+
+    ''' <summary>
+    ''' Fills tvwCat with the categories under the root for the action: the non-application root
+    ''' for accessories, the application catalogue root otherwise. The caller sets _ReqItemTypeType
+    ''' first. The grids are built here, before any node click adds rows to them.
+    ''' </summary>
+    Private Sub LoadMasterCategories(ByVal eAction As eCatAction)
+        InitializeDC()
+        If eAction = eCatAction.eCatAction_Accessories Then
+            LoadRootCategories(tvwCat, eCategoryId.eCategoryId_NON_Application)
+        Else
+            LoadRootCategories(tvwCat, eCategoryId.eCategoryId_Application)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Fills tvwLab from the labour root, asking for the same item types as tvwLab_NodeMouseClick.
+    ''' </summary>
+    Private Sub LoadLabourCategories()
+        InitializeLabourGrid()
+        SetReqItemTypeType(eCatAction.eCatAction_Catalog)
+        LoadRootCategories(tvwLab, eCategoryId.eCategoryId_Labor)
+    End Sub
+
+    ''' <summary>
+    ''' Adds a root node per item of the root category, with the WLCAT.Category (or ItemType) as Tag
+    ''' for the node-click handlers. The request runs like the ones in CategoryNodeClick: the
+    ''' progress box waits for oCatS_getCategoryCompleted to store _oCategory, which is cleared
+    ''' first so that a failed request adds nothing.
+    ''' </summary>
+    Private Sub LoadRootCategories(ByVal tvw As TreeView, ByVal eRootId As eCategoryId)
+        Try
+            tvw.Nodes.Clear()
+            _oCategory = Nothing
+            oCatS.SetClientCredential(UT1)
+            oCatS.SetPolicy(oPolicy)
+            oCatS.getCategoryAsync(CStr(CInt(eRootId)), CStr(0), CStr(1), _ReqItemTypeType)
+            StartProgress("In Progress. Please wait...")
+            If _oCategory Is Nothing OrElse _oCategory.Items Is Nothing Then Exit Sub
+            For i As Integer = 0 To _oCategory.Items.Length - 1
+                If TypeOf _oCategory.Items(i) Is WLCAT.Category Or TypeOf _oCategory.Items(i) Is WLCAT.ItemType Then
+                    AddNode(tvw, Nothing, _oCategory.Items(i).id.ToString, _oCategory.Items(i).description, _oCategory.Items(i), Nothing)
+                End If
+            Next
+        Catch ex As Exception
+            DisplayErrorMessage(ex.Message.ToString)
+        End Try
     End Sub
 
 

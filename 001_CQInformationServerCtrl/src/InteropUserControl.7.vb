@@ -102,6 +102,16 @@ Partial Public Class InteropUserControl
         SetCheckBoxState(oNode, eNodeState.eNoCheckBox)
     End Sub
 
+    ''' <summary>
+    ''' WinForms under Mono draws a box on every node of a tree with CheckBoxes and has no per-node
+    ''' switch, so the state is kept in the node's StateImageIndex instead. A node in eNoCheckBox is
+    ''' unchecked here, and tvwPartsViewDet_BeforeCheck refuses any later check on it.
+    ''' </summary>
+    Private Sub SetCheckBoxState(ByVal oNode As TreeNode, ByVal state As eNodeState)
+        If state = eNodeState.eNoCheckBox Then oNode.Checked = False
+        oNode.StateImageIndex = state
+    End Sub
+
     Private Sub AddPartToTree(ByVal PassId As WLPART.PartId, ByVal PassDesc As String, ByVal PassMan As String, ByVal PassInfo As WLPART.Information, ByVal PassNode As TreeNode, Optional ByVal ItemPosition As String = "", Optional ByVal ItemDescription As String = "")
         Dim oPartInvItem As PartInvItem = Nothing
         Dim oAlternatePartItem As TreeNode

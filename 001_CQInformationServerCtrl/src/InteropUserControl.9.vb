@@ -299,6 +299,81 @@ Partial Public Class InteropUserControl
         InitializeLabourGrid()
     End Sub
 
+    ''' <summary>
+    ''' Rebuilds grdPV, which also empties it. InitGrid is set meanwhile so that grdPV's layout
+    ''' events do not save the layout being built. Saved widths and display order come back only
+    ''' when the user chose to keep them.
+    ''' </summary>
+    Private Sub InitializePartsGrid()
+        Dim i, iPos, iEnd As Integer
+        Try
+            InitGrid = True
+            AddPartsGridColumns(grdPV)
+            If My.Settings.PRESERVECOLWIDTH AndAlso My.Settings.PARTSVIEWCOLWIDTH IsNot Nothing Then
+                For i = 0 To Math.Min(My.Settings.PARTSVIEWCOLWIDTH.Count, grdPV.Columns.Count) - 1
+                    grdPV.Columns(i).Width = CInt(My.Settings.PARTSVIEWCOLWIDTH(i))
+                Next
+            End If
+            ' Each column, in rising order of its saved position, moves to the end. .NET takes no
+            ' DisplayIndex past the last place; Mono re-sorts the columns by the value, and a value
+            ' equal to another column's leaves their order to chance, so it needs one past all.
+            If My.Settings.PRESERVECOLPOS AndAlso My.Settings.PARTSVIEWCOLPOS IsNot Nothing Then
+                iEnd = IIf(Type.GetType("Mono.Runtime") Is Nothing, grdPV.Columns.Count - 1, Integer.MaxValue)
+                For iPos = 0 To grdPV.Columns.Count - 1
+                    i = My.Settings.PARTSVIEWCOLPOS.IndexOf(CStr(iPos))
+                    If i >= 0 AndAlso i < grdPV.Columns.Count Then grdPV.Columns(i).DisplayIndex = iEnd
+                Next
+            End If
+        Catch ex As Exception
+            DisplayErrorMessage(ex.Message.ToString)
+        Finally
+            InitGrid = False
+        End Try
+    End Sub
+
+    Private Sub InitializeLabourGrid()
+        AddGridColumns(grdLab, GetType(eGrdLaborViewColumns), New String() {"", "Qty", "Operation", "Skill", "Est. Time", "Sales Class", "Extend"}, True)
+    End Sub
+
+    ''' <summary>
+    ''' The parts layout of grdPV and grdOrder. The LORDAREL pricing columns (CQ list, cost and core)
+    ''' show per DISPLAYCQPRICING; the DALLANOR columns, which the host fills through
+    ''' GetInventoryItem (customer price, list, QOH and sales class), show per DISPLAYAICOLS.
+    ''' </summary>
+    Private Sub AddPartsGridColumns(ByVal grd As DataGridView)
+        AddGridColumns(grd, GetType(eGrdPartViewColumns), New String() {"", "Info", "Qty", "Line", "Part #", "Description", "Manufacturer", _
+                       "CQ List", "CQ Cost", "CQ Core", "Cust Price", "List", "My QOH", "Store Qty", "Network Qty", "DC Qty", "Per Car", "Sales Class"}, True)
+        For Each eCol As eGrdPartViewColumns In New eGrdPartViewColumns() {eGrdPartViewColumns.GrdPartViewColumns_CQList, _
+                eGrdPartViewColumns.GrdPartViewColumns_CQCost, eGrdPartViewColumns.GrdPartViewColumns_CQCore}
+            grd.Columns(eCol).Visible = My.Settings.DISPLAYCQPRICING
+        Next
+        For Each eCol As eGrdPartViewColumns In New eGrdPartViewColumns() {eGrdPartViewColumns.GrdPartViewColumns_CustPrice, eGrdPartViewColumns.GrdPartViewColumns_List, _
+                eGrdPartViewColumns.GrdPartViewColumns_MyQoh, eGrdPartViewColumns.GrdPartViewColumns_InvSC}
+            grd.Columns(eCol).Visible = My.Settings.DISPLAYAICOLS
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Replaces grd's columns, which also empties it, with one column per member of the column
+    ''' enum tColumns, named after the member. Column 0 is a check box when bCheckBox is set; the
+    ''' others hold text.
+    ''' </summary>
+    Private Sub AddGridColumns(ByVal grd As DataGridView, ByVal tColumns As Type, ByVal sHeaders() As String, ByVal bCheckBox As Boolean)
+        Dim oCol As DataGridViewColumn
+        grd.Columns.Clear()
+        For Each iCol As Integer In [Enum].GetValues(tColumns)
+            If iCol = 0 And bCheckBox Then
+                oCol = New DataGridViewCheckBoxColumn
+                oCol.Width = 25
+            Else
+                oCol = New DataGridViewTextBoxColumn
+            End If
+            oCol.Name = [Enum].GetName(tColumns, iCol)
+            oCol.HeaderText = sHeaders(iCol)
+            grd.Columns.Add(oCol)
+        Next
+    End Sub
+
     Private Sub tvwCat_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
 
     End Sub
@@ -384,6 +459,32 @@ Partial Public Class InteropUserControl
 
     End Sub
 
+    ''' <summary>
+    ''' Keeps grdPV's column widths in My.Settings, one entry per column in column order, for
+    ''' InitializePartsGrid. A grid not built yet keeps what was saved before. Saving to disk is
+    ''' left to the caller.
+    ''' </summary>
+    Private Sub SetPartsViewColumnWidth()
+        Dim oWidths As New System.Collections.Specialized.StringCollection
+        If grdPV.Columns.Count = 0 Then Exit Sub
+        For Each oCol As DataGridViewColumn In grdPV.Columns
+            oWidths.Add(CStr(oCol.Width))
+        Next
+        My.Settings.PARTSVIEWCOLWIDTH = oWidths
+    End Sub
+
+    ''' <summary>
+    ''' Keeps grdPV's column display order the same way: entry i is the DisplayIndex of column i.
+    ''' </summary>
+    Private Sub SetPartsViewColumnDisplayIndex()
+        Dim oPositions As New System.Collections.Specialized.StringCollection
+        If grdPV.Columns.Count = 0 Then Exit Sub
+        For Each oCol As DataGridViewColumn In grdPV.Columns
+            oPositions.Add(CStr(oCol.DisplayIndex))
+        Next
+        My.Settings.PARTSVIEWCOLPOS = oPositions
+    End Sub
+
     Private Sub grdPV_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles grdPV.DataError
     End Sub
 
@@ -425,6 +526,24 @@ Partial Public Class InteropUserControl
 
 
     End Sub
+
+    ''' <summary>
+    ''' Stock tooltip for one location type: one line per location of that type, its description
+    ''' (or the type) and quantity, then the delivery estimate when given. For example "Main St: 3
+    ''' (2 days)". No information or no location of that type gives "".
+    ''' </summary>
+    Private Function SetLocationPer(ByVal oLoc As WLPART.LocationType, ByVal oInfo As WLPART.Information) As String
+        Dim sLines As New List(Of String)
+        If oInfo Is Nothing OrElse oInfo.location Is Nothing Then Return ""
+        For Each oLocation As WLPART.Location In oInfo.location
+            If oLocation.type = oLoc Then
+                sLines.Add(IIf(oLocation.locationDescription Is Nothing, oLoc.ToString, oLocation.locationDescription) & ": " & _
+                           IIf(oLocation.quantity Is Nothing, "0", oLocation.quantity) & _
+                           IIf(String.IsNullOrEmpty(oLocation.deliveryEstimate), "", " (" & oLocation.deliveryEstimate & ")"))
+            End If
+        Next
+        Return String.Join(vbCrLf, sLines.ToArray)
+    End Function
 
     Private Sub tvwLab_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvwLab.AfterSelect
     End Sub

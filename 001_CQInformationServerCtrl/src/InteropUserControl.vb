@@ -32,6 +32,21 @@ Partial Public Class InteropUserControl
     ''' </summary>
     Public Shadows Event Click As ClickEventHandler
 
+    Public Delegate Sub OrderConfirmationEventHandler(ByVal oPartsSet As PartsItemsSet)
+    ' The host fills the prices, margins, stock and sales class into the item it is handed.
+    Public Delegate Sub GetInventoryItemEventHandler(ByVal oPartItem As PartInvItem)
+    Public Delegate Sub PlacePartsOnROEventHandler(ByVal oPartsSet As PartsItemsSet)
+    Public Delegate Sub PlaceLabourOnROEventHandler(ByVal oLabSet As LabItemsSet)
+    Public Delegate Sub SaveVehicleDataEventHandler()
+    Public Delegate Sub ExitCatalogEventHandler()
+    Public Delegate Sub DetailViewItemCheckedEventHandler(ByVal oPartsSet As PartsItemsSet)
+    Public Delegate Sub VehicleDescChangedEventHandler(ByVal sVehDesc As String)
+    ' ByRef: the host answers on each timer tick whether a repair order is open, which sets
+    ' bEnableROExport.
+    Public Delegate Sub ROStatusOnEventHandler(ByRef bROStatus As Boolean)
+    Public Delegate Sub InsertItemFromInventoryEventHandler(ByVal oPartItem As PartInvItem)
+    Public Delegate Sub ClickEventHandler()
+
 
     Dim bEnableROExport As Boolean
     'Profile DB (Web Service) Helper elements

@@ -68,6 +68,7 @@ Partial Public Class InteropUserControl
     '.........................................................................................
     '.........................................................................................
     Public Event DblClick As DblClickEventHandler
+    Public Delegate Sub DblClickEventHandler()
 
     Public ReadOnly Property Version() As String
         Get
@@ -253,6 +254,12 @@ Partial Public Class InteropUserControl
     Private Event CloseAndExitCatalog As CloseAndExitCatalogEventHandler
     Private _oVehicleACESOptions As WLVEH.ACESOptions
     Private Event ShowOrder As ShowOrderEventHandler 'Show order form & closing of Control
+    ' Raised with the vehicle attribute the catalog still needs (VehicleOK, service faults).
+    Private Delegate Sub MissingVehicleInfoEventHandler(ByVal oMissingQualifier As WLVEH.ACESAttribute)
+    Private Delegate Sub GetVehicleDescriptionForDisplayEventHandler(ByVal oDesc As WLVEH.Description)
+    Private Delegate Sub ShowHideTabEventHandler(ByVal oTab As System.Windows.Forms.TabPage)
+    Private Delegate Sub CloseAndExitCatalogEventHandler()
+    Private Delegate Sub ShowOrderEventHandler()
     Public Property DevMode() As Boolean
         Get
             Return _Devmode

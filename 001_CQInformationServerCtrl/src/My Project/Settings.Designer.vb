@@ -149,6 +149,28 @@ Namespace My
                 Me("CUSTOMEXPORT") = value
             End Set
         End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property PARTSVIEWCOLWIDTH() As Global.System.Collections.Specialized.StringCollection
+            Get
+                Return CType(Me("PARTSVIEWCOLWIDTH"),Global.System.Collections.Specialized.StringCollection)
+            End Get
+            Set
+                Me("PARTSVIEWCOLWIDTH") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property PARTSVIEWCOLPOS() As Global.System.Collections.Specialized.StringCollection
+            Get
+                Return CType(Me("PARTSVIEWCOLPOS"),Global.System.Collections.Specialized.StringCollection)
+            End Get
+            Set
+                Me("PARTSVIEWCOLPOS") = value
+            End Set
+        End Property
     End Class
 End Namespace
 

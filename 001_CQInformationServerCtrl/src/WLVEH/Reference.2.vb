@@ -123,6 +123,8 @@ Namespace WLVEH
         transmissionMfr
         
         transmissionElecControlled
+        
+        LicensePlateRegistrationState
     End Enum
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42"),  _
