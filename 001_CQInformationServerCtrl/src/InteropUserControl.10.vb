@@ -93,6 +93,13 @@ Partial Public Class InteropUserControl
         End Try
 
     End Sub
+    ''' <summary>
+    ''' A node chosen with the keys does what a click does. Clicks are left to NodeMouseClick, so the
+    ''' action runs once, and the tree's own choice of its first node on focus (Unknown) does nothing.
+    ''' </summary>
+    Private Sub tvwVehQual_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvwVehQual.AfterSelect
+        If e.Action = TreeViewAction.ByKeyboard Then tvwVehQual_NodeMouseClick(sender, New TreeNodeMouseClickEventArgs(e.Node, MouseButtons.None, 0, 0, 0))
+    End Sub
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         oVehS.getVehicleDetails(_oVehicle)
     End Sub

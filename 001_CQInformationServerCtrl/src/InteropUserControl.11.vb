@@ -185,6 +185,28 @@ Partial Public Class InteropUserControl
         AddGridColumns(grdVehInfo, GetType(eGrdVehInfo), New String() {"Description", "Note"}, False)
     End Sub
 
+    Private Sub grdVehInfo_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles grdVehInfo.CellBeginEdit
+        ' The Vehicle Information grid is read-only.
+        e.Cancel = True
+    End Sub
+
+    Private Sub grdVehInfo_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdVehInfo.CellContentClick
+        ' A diagram link's cell keeps its InfoLink in the Tag; the diagram opens as part details do.
+        If e.RowIndex = -1 OrElse e.ColumnIndex = -1 Then Exit Sub
+        If grdVehInfo.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag Is Nothing Then Exit Sub
+        DisplayImage(grdVehInfo.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag.uri, "", "", True)
+    End Sub
+
+    Private Sub grdVehInfo_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdVehInfo.MouseMove
+        ' The hand shows over a diagram link.
+        Dim p As DataGridView.HitTestInfo = grdVehInfo.HitTest(e.X, e.Y)
+        If p.RowIndex >= 0 AndAlso p.ColumnIndex >= 0 AndAlso grdVehInfo.Rows(p.RowIndex).Cells(p.ColumnIndex).Tag IsNot Nothing Then
+            grdVehInfo.Cursor = Cursors.Hand
+        Else
+            grdVehInfo.Cursor = Cursors.Default
+        End If
+    End Sub
+
 #End Region
 
 #Region "Order Tab Functions"
@@ -327,7 +349,7 @@ Partial Public Class InteropUserControl
                                             Next
 
                                             If sPartnotes <> String.Empty Then
-                                                .Rows(iRow).Cells(5).Value = grdPV.Rows(iRow).Cells(5).Value & vbCrLf & sPartnotes
+                                                .Rows(iRow).Cells(5).Value = .Rows(iRow).Cells(5).Value & vbCrLf & sPartnotes
                                             End If
                                             'PerCar QTY
                                             .Rows(iRow).Cells(16).Value = IIf(P1(i).information.perCarQuantity Is Nothing, 0, P1(i).information.perCarQuantity)
@@ -553,6 +575,23 @@ Partial Public Class InteropUserControl
             Case ePartsDisplayView.ePartsDisplayView_TreeView
                 PlacePartsFromTreeViewToRO()
         End Select
+    End Sub
+
+    ''' <summary>
+    ''' The settings panel's Apply: its choices go to My.Settings and are saved, and the parts grid is
+    ''' rebuilt with them. The layout shown is kept first when its widths or positions are to be kept.
+    ''' </summary>
+    Private Sub cmdApplySettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdApplySettings.Click
+        My.Settings.DISPLAYAICOLS = chkShowAICols.Checked
+        My.Settings.DISPLAYCQPRICING = chkShowCQPricing.Checked
+        My.Settings.PRESERVECOLWIDTH = chkPreserveColWidth.Checked
+        My.Settings.PRESERVECOLPOS = chkPreserveColPos.Checked
+        My.Settings.USEPARTDESCRIPTION = chkUsePartsDesc.Checked
+        SetPartsCustomExport()
+        If My.Settings.PRESERVECOLWIDTH Then SetPartsViewColumnWidth()
+        If My.Settings.PRESERVECOLPOS Then SetPartsViewColumnDisplayIndex()
+        ChangeAndPersistSettings()
+        InitializePartsGrid()
     End Sub
 
     ''' <summary>

@@ -181,6 +181,13 @@ Partial Public Class InteropUserControl
         SetMainMode(e.Node.Tag, False, True, True)
         DoNotActivateTab = False
     End Sub
+    ''' <summary>
+    ''' A node chosen with the keys does what a click does. Clicks are left to NodeMouseClick, so the
+    ''' action runs once, and the tree's own choice of its first node on focus (Unknown) does nothing.
+    ''' </summary>
+    Private Sub tvwMainMenu_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvwMainMenu.AfterSelect
+        If e.Action = TreeViewAction.ByKeyboard Then tvwMainMenu_NodeMouseClick(sender, New TreeNodeMouseClickEventArgs(e.Node, MouseButtons.None, 0, 0, 0))
+    End Sub
     Public Sub SetMainMode(ByVal SetMode As eMainMenuMode, Optional ByVal bSetNodeBackColor As Boolean = False, Optional ByVal bShowTab As Boolean = True, Optional ByVal bClear As Boolean = True)
         ' MainMenuMode must be set before ClearItems, because ClearItems picks which controls to
         ' empty from MainMenuMode. That means the new mode's controls are cleared, not the old
@@ -230,6 +237,11 @@ Partial Public Class InteropUserControl
 
     Private Sub lblExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblExit.Click
         RaiseEvent CloseAndExitCatalog()
+    End Sub
+
+    Private Sub lblExit_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblExit.MouseMove
+        ' The hand shows that the label is clickable.
+        lblExit.Cursor = Cursors.Hand
     End Sub
 
     Private Sub picExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picExit.Click

@@ -881,4 +881,23 @@ Partial Public Class InteropUserControl
         SetVehicleQualifiersMaster()
 
     End Sub
+
+    ''' <summary>
+    ''' A value chosen in a VehicleOld combo (a MyList item from FindVehileBy): the vehicle becomes the
+    ''' values chosen down to this level, and FindVehileBy lists the next level, its ResetControls
+    ''' emptying the levels below. After the submodel the engine bases come in tvwVehQual. A combo
+    ''' emptied by ResetControls chooses nothing.
+    ''' </summary>
+    Private Sub cmbvLevel_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbvY.SelectedIndexChanged, cmbvMk.SelectedIndexChanged, cmbvMd.SelectedIndexChanged, cmbvSubMd.SelectedIndexChanged
+        Dim oCbs() As ComboBox = {cmbvY, cmbvMk, cmbvMd, cmbvSubMd}
+        Dim oQuals() As WLVEH.ItemsChoiceType = {WLVEH.ItemsChoiceType.year, WLVEH.ItemsChoiceType.make, WLVEH.ItemsChoiceType.model, WLVEH.ItemsChoiceType.submodel}
+        Dim oNext() As WLVEH.ACESAttribute = {WLVEH.ACESAttribute.make, WLVEH.ACESAttribute.model, WLVEH.ACESAttribute.submodel, WLVEH.ACESAttribute.engineBase}
+        Dim i As Integer = Array.IndexOf(oCbs, sender)
+        If oCbs(i).SelectedItem Is Nothing Then Exit Sub
+        ClearVehicleItem(True, oQuals(0), _oVehicle)
+        For j As Integer = 0 To i
+            AddVehicleQualifier(oQuals(j), CType(oCbs(j).SelectedItem, MyList).id, _oVehicle)
+        Next
+        FindVehileBy(oNext(i))
+    End Sub
 End Class

@@ -67,15 +67,15 @@ Partial Public Class InteropUserControl
 
             lRowId = grdPV.Rows.Add()
             grdPV.Rows(lRowId).DefaultCellStyle.BackColor = System.Drawing.Color.FromArgb(210, 230, 244)
-            grdPV.Rows(lRowId).Cells(1).Value = "Supersession to " & MainPart.line & " " & MainPart.number
-            grdPV.Rows(lRowId).Cells(6).Value = "Supersession to " & MainPart.line & " " & MainPart.number
+            grdPV.Rows(lRowId).Cells(1).Value = "Alternate  to " & MainPart.line & " " & MainPart.number
+            grdPV.Rows(lRowId).Cells(6).Value = "Alternate  to " & MainPart.line & " " & MainPart.number
             grdPV.Rows(lRowId).Tag = "HMrg"
           Case ePartType.ePartType_SUPERSESSION
 
             lRowId = grdPV.Rows.Add()
             grdPV.Rows(lRowId).DefaultCellStyle.BackColor = System.Drawing.Color.FromArgb(240, 219, 210)
-            grdPV.Rows(lRowId).Cells(1).Value = "Alternate  to " & MainPart.line & " " & MainPart.number
-            grdPV.Rows(lRowId).Cells(6).Value = "Alternate  to " & MainPart.line & " " & MainPart.number
+            grdPV.Rows(lRowId).Cells(1).Value = "Supersession to " & MainPart.line & " " & MainPart.number
+            grdPV.Rows(lRowId).Cells(6).Value = "Supersession to " & MainPart.line & " " & MainPart.number
             grdPV.Rows(lRowId).Tag = "HMrg"
         End Select
 

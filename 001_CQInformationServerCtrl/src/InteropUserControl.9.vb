@@ -499,28 +499,32 @@ Partial Public Class InteropUserControl
         grdPV.Rows(HTI.RowIndex).Cells(0).Value = Not grdPV.Rows(HTI.RowIndex).Cells(0).Value
     End Sub
 
-    Private Sub grdPV_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdPV.MouseMove
-        Dim p As DataGridView.HitTestInfo = grdPV.HitTest(e.X, e.Y)
+    ''' <summary>
+    ''' Serves grdPV and grdOrder, which share the parts layout: the grid is the sender.
+    ''' </summary>
+    Private Sub grdPV_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdPV.MouseMove, grdOrder.MouseMove
+        Dim grd As DataGridView = CType(sender, DataGridView)
+        Dim p As DataGridView.HitTestInfo = grd.HitTest(e.X, e.Y)
         If p.RowIndex = -1 Then Exit Sub
-        With grdPV
+        With grd
             Select Case p.ColumnIndex
                 Case 4
-                    If grdPV.Rows(p.RowIndex).Cells(p.ColumnIndex).Tag IsNot Nothing Then
-                        grdPV.Cursor = Cursors.Hand
+                    If grd.Rows(p.RowIndex).Cells(p.ColumnIndex).Tag IsNot Nothing Then
+                        grd.Cursor = Cursors.Hand
                     Else
-                        grdPV.Cursor = Cursors.Default
+                        grd.Cursor = Cursors.Default
                     End If
                 ' Stock tooltips are built on hover from the Information object in the cell's Tag:
                 ' column 13 is store (ss), 14 network (sn) and 15 DC (dc). TryCast gives Nothing
                 ' when the Tag holds something else. The cursor is left as it is in these columns.
                 Case 13
-                    grdPV.Rows(p.RowIndex).Cells(13).ToolTipText = SetLocationPer(WLPART.LocationType.ss, TryCast(grdPV.Rows(p.RowIndex).Cells(13).Tag, WLPART.Information))
+                    grd.Rows(p.RowIndex).Cells(13).ToolTipText = SetLocationPer(WLPART.LocationType.ss, TryCast(grd.Rows(p.RowIndex).Cells(13).Tag, WLPART.Information))
                 Case 14
-                    grdPV.Rows(p.RowIndex).Cells(14).ToolTipText = SetLocationPer(WLPART.LocationType.sn, TryCast(grdPV.Rows(p.RowIndex).Cells(14).Tag, WLPART.Information))
+                    grd.Rows(p.RowIndex).Cells(14).ToolTipText = SetLocationPer(WLPART.LocationType.sn, TryCast(grd.Rows(p.RowIndex).Cells(14).Tag, WLPART.Information))
                 Case 15
-                    grdPV.Rows(p.RowIndex).Cells(15).ToolTipText = SetLocationPer(WLPART.LocationType.dc, TryCast(grdPV.Rows(p.RowIndex).Cells(15).Tag, WLPART.Information))
+                    grd.Rows(p.RowIndex).Cells(15).ToolTipText = SetLocationPer(WLPART.LocationType.dc, TryCast(grd.Rows(p.RowIndex).Cells(15).Tag, WLPART.Information))
                 Case Else
-                    grdPV.Cursor = Cursors.Default
+                    grd.Cursor = Cursors.Default
             End Select
         End With
 

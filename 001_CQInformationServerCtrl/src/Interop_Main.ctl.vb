@@ -462,7 +462,7 @@ Partial Public Class InteropUserControl
             oParentNode.Tag = eMainMenuMode.eMainMenuMode_SRCH_PART
             oParentNode = .Nodes.Add(eMainMenuMode.eMainMenuMode_LAB.ToString(), "Labour")
             oParentNode.Tag = eMainMenuMode.eMainMenuMode_LAB
-            oParentNode = .Nodes.Add(eMainMenuMode.eMainMenuMode_LAB.ToString(), "Settings")
+            oParentNode = .Nodes.Add(eMainMenuMode.eMainMenuMode_SETT.ToString(), "Settings")
             oParentNode.Tag = eMainMenuMode.eMainMenuMode_SETT
             ' Only the last node added is expanded.
             oParentNode.Expand()
@@ -479,6 +479,7 @@ Partial Public Class InteropUserControl
             '' Create the Password as Usernametoken
             UT1 = New UsernameToken(AccUsrName, AccUsrPsw, PasswordOption.SendHashed)
             _StoreId = StoreNum
+            SystemID = _SystemID
             '' Create the policy to be evaluated
             CreateClientPolicy()
             '' Get the features of the ACES web services that this client belong to (Parts, CAT)

@@ -93,6 +93,8 @@ Public Class GridAndSettingsTests
         Finally
             oSettings.PRESERVECOLWIDTH = bW : oSettings.PRESERVECOLPOS = bP
             oSettings.PARTSVIEWCOLWIDTH = oW : oSettings.PARTSVIEWCOLPOS = oP
+            ' Resizing a kept column saves the settings: the saved file gets its values back too.
+            oSettings.Save()
         End Try
     End Sub
 

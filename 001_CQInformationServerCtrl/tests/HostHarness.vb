@@ -53,8 +53,9 @@ Public MustInherit Class HostTest
         Dim oThread As New Thread(Sub()
                                       Dim oTimer As New Windows.Forms.Timer With {.Interval = 100}
                                       Try
-                                          SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
+                                          WindowsFormsSynchronizationContext.AutoInstall = False
                                           oForm = New Form With {.Width = 1150, .Height = 760}
+                                          SynchronizationContext.SetSynchronizationContext(New ThreadFormsContext(oForm))
                                           oCtl = New InteropUserControl With {.Dock = DockStyle.Fill}
                                           oForm.Controls.Add(oCtl)
                                           oCtl.OperationMode = eMode
@@ -144,5 +145,32 @@ Public MustInherit Class HostTest
 
     Private Shared Function Parts(ByVal oSet As PartsItemsSet) As String
         Return String.Join(", ", oSet.GetPartItemsCol.Cast(Of PartInvItem).Select(Function(o) o.Linecode & " " & o.Partnumber & " x" & o.QTY))
+    End Function
+End Class
+
+''' <summary>
+''' Mono's WindowsFormsSynchronizationContext posts through one control, made on the first thread that
+''' used it, so the web services' replies to a later test's thread never come back. Set on a test's UI
+''' thread, this context posts them to a control of that thread.
+''' </summary>
+Public Class ThreadFormsContext
+    Inherits SynchronizationContext
+
+    Private ReadOnly oTarget As Control
+
+    Public Sub New(ByVal oControl As Control)
+        oTarget = oControl
+    End Sub
+
+    Public Overrides Sub Post(ByVal d As SendOrPostCallback, ByVal state As Object)
+        oTarget.BeginInvoke(d, state)
+    End Sub
+
+    Public Overrides Sub Send(ByVal d As SendOrPostCallback, ByVal state As Object)
+        oTarget.Invoke(d, state)
+    End Sub
+
+    Public Overrides Function CreateCopy() As SynchronizationContext
+        Return Me
     End Function
 End Class

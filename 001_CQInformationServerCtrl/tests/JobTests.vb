@@ -3,7 +3,7 @@ Imports Xunit
 
 ' One test a job (shared/JOBS.md), through the control as the example host joins it.
 Public Class JobTests
-    Inherits HostTest
+    Inherits CatalogSteps
 
     <Fact>
     Public Sub J1_HostedControlShowsAndPassesColoursAndClicks()
@@ -29,5 +29,314 @@ Public Class JobTests
                       Assert.NotNull(oCtl.tvwMainMenu.Nodes(InteropUserControl.eMainMenuMode.eMainMenuMode_LAB.ToString))
                       Assert.Empty(Dialogs)
                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J3_EachModeShowsItsTabsAndAMenuClickPaintsItsNodeAndOpensItsPanel()
+        RunHosted(Sub()
+                Assert.Equal({"TabVehicle", "TabCategory", "TabLabour", "TabOrder"}, TabNames())
+                oCtl.tabMain.SelectedTab = oCtl.TabLabour
+                Assert.Equal(Color.FromArgb(204, 219, 232), MenuNode(InteropUserControl.eMainMenuMode.eMainMenuMode_LAB).BackColor)
+                Assert.Same(oCtl.TabVehicle, oCtl.tabMain.SelectedTab)
+                ClickNode(MenuNode(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART))
+                Assert.Same(oCtl.TabCategory, oCtl.tabMain.SelectedTab)
+                Assert.Equal("Search Part Numbers", oCtl.lblCatInfoSel.Text)
+                Assert.Equal(Color.FromArgb(204, 219, 232), MenuNode(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART).BackColor)
+                ClickNode(MenuNode(InteropUserControl.eMainMenuMode.eMainMenuMode_SETT))
+                Assert.True(oCtl.PanSettings.Visible)
+                oCtl.OverwriteMainMenuMode(InteropUserControl.eMainMenuMode.eMainMenuMode_INTER)
+                Assert.Equal("Search Interchange OEM/Aftermarket Part Numbers", oCtl.lblCatInfoSel.Text)
+                oCtl.OperationMode = InteropUserControl.eOperationMode.opMod_Detail
+                Assert.Equal({"TabVehicle", "TabCategory", "TabLabour"}, TabNames())
+                oCtl.OperationMode = InteropUserControl.eOperationMode.opMod_Order
+                Assert.Equal({"TabOrder"}, TabNames())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J4_AHostVehicleIsDescribedAndSentAndAMissingEngineIsAskedFor()
+        RunHosted(Sub()
+                Assert.True(oCtl.SetVehicleQualifiers("9001", "", "", "", "", ""))
+                Assert.Equal("2005 Ford Focus SE FWD GAS", oCtl.lblVehSelected.Text)
+                Assert.Contains("VehicleDescChanged: " & oCtl.lblVehSelected.Text, HostEvents)
+                oCtl.oVehicle = New WLVEH.Vehicle With {.Items = {"9011"}, .ItemsElementName = {WLVEH.ItemsChoiceType.vehicleConfig}}
+                oCtl.PostAndGetVehicleInfo()
+                Assert.Equal("2007 Chevrolet Malibu LS FWD GAS", oCtl.lblVehSelected.Text)
+                Assert.False(oCtl.SetVehicleQualifiers("", "7008", "", "", "", ""))
+                Assert.Equal({"2.4 L, L 4", "3.0 L, V 6"}, Choices())
+                Assert.Equal(WLVEH.ItemsChoiceType.engineBase, oCtl.lblSelectQualifier.Tag)
+                Assert.Empty(Dialogs)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J5_TheUserQualifiesTheVehicleLevelByLevelAndCanResetIt()
+        RunHosted(Sub()
+                ChooseVehicle("2005", "Ford")
+                Assert.Equal({"F-150", "Focus"}, Choices())
+                Pick("Focus") : Pick("SE")
+                Assert.Equal({"2005", "Ford", "Focus", "SE"}, {oCtl.lblYr.Text, oCtl.lblMk.Text, oCtl.lblMd.Text, oCtl.lblSubMd.Text})
+                Assert.Contains(HostEvents, Function(s) s.StartsWith("VehicleDescChanged: 2005 Ford Focus SE"))
+                Assert.Same(oCtl.TabCategory, oCtl.tabMain.SelectedTab)
+                oCtl.tabMain.SelectedTab = oCtl.TabVehicle
+                Raise(oCtl.lblMd, "OnClick", EventArgs.Empty)
+                Assert.Equal({"F-150", "Focus"}, Choices())
+                oCtl.cmdResetVehicle.PerformClick()
+                Assert.Equal({"2005", "2006", "2007"}, Choices())
+                Assert.Empty(Dialogs)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J6_BrowsingTheCatalogListsSubcategoriesThenPartsLabourAndDiagrams()
+        RunHosted(Sub()
+                ChooseVehicle("2005", "Ford", "Focus", "SE")
+                Assert.Equal({"Brakes", "Engine", "Drivetrain"}, NodeTexts(oCtl.tvwCat.Nodes))
+                ClickNode(oCtl.tvwCat.Nodes(0))
+                Assert.Equal({"Brake Pads", "Brake Rotors"}, NodeTexts(oCtl.tvwCat.Nodes(0).Nodes))
+                ClickNode(oCtl.tvwCat.Nodes(0).Nodes(0))
+                Assert.Equal({"PD1234", "PD1234M", "PD2210", "PD2210A"}, PartNumbers(oCtl.grdPV))
+                Assert.Contains("GetInventoryItem: BRK PD1234", HostEvents)
+                Assert.Contains(oCtl.TabVehInfo, oCtl.tabMain.TabPages.Cast(Of TabPage))
+                Dim iDiagram As Integer = oCtl.grdVehInfo.Rows.Cast(Of DataGridViewRow).First(Function(r) "42".Equals(r.Cells(0).Value)).Index
+                Raise(oCtl.grdVehInfo, "OnCellContentClick", New DataGridViewCellEventArgs(0, iDiagram))
+                Assert.Equal({"LORDAREL - Part Details: "}, Dialogs)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J7_AccessoriesAreBrowsedWithoutAVehicle()
+        RunHosted(Sub()
+                ClickNode(MenuNode(InteropUserControl.eMainMenuMode.eMainMenuMode_ACC))
+                Assert.Equal({"Floor Mats", "Shop Tools"}, NodeTexts(oCtl.tvwCat.Nodes))
+                ClickNode(oCtl.tvwCat.Nodes(1))
+                Assert.Equal({"SK1000", "TW250"}, PartNumbers(oCtl.grdPV))
+                Assert.Empty(Dialogs)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J8_AKeywordListsMatchingPartAndLabourItemTypes()
+        RunHosted(Sub()
+                ChooseVehicle("2005", "Ford", "Focus", "SE")
+                oCtl.txtSearch.Text = "Brake"
+                oCtl.cmdSearch.PerformClick()
+                Assert.Equal({"Disc Brake Pad", "Disc Brake Rotor"}, NodeTexts(oCtl.tvwCat.Nodes))
+                Assert.Equal({"Disc Brake Pads Replace", "Disc Brake Rotor Replace"}, NodeTexts(oCtl.tvwLab.Nodes))
+                oCtl.txtSearch.Text = "Oil"
+                Raise(oCtl.txtSearch, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                Assert.Equal({"Engine Oil Filter"}, NodeTexts(oCtl.tvwCat.Nodes))
+                ClickNode(oCtl.tvwCat.Nodes(0))
+                Assert.Equal({"OF100", "OF100A"}, PartNumbers(oCtl.grdPV))
+                Assert.Empty(Dialogs)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J9_PartNumberAndInterchangeSearchesListTheParts()
+        RunHosted(Sub()
+                Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "PD1234")
+                Assert.Equal({"PD1234", "PD1234M", "PD1234M"}, PartNumbers(oCtl.grdPV))
+                Search(InteropUserControl.eMainMenuMode.eMainMenuMode_INTER, "PH3614")
+                Assert.Equal({"OF100", "OF100A"}, PartNumbers(oCtl.grdPV))
+                Assert.Empty(Dialogs)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J10_LabourOperationsAreListedAndTheCheckedOnePlacedOnTheRO()
+        RunHosted(Sub()
+                ChooseVehicle("2005", "Ford", "Focus", "SE")
+                ClickNode(MenuNode(InteropUserControl.eMainMenuMode.eMainMenuMode_LAB))
+                Assert.Equal({"Brakes", "Engine Maintenance"}, NodeTexts(oCtl.tvwLab.Nodes))
+                ClickNode(oCtl.tvwLab.Nodes(0))
+                Assert.Equal("Front - R&R", oCtl.grdLab.Rows(1).Cells(2).Value)
+                WaitForROStatus()
+                oCtl.grdLab.Rows(1).Cells(0).Value = True
+                MenuClick(oCtl.grdLab, 1, oCtl.MenuItemAddLabourToRO)
+                Assert.Contains(HostEvents, Function(s) s.StartsWith("PlaceLabourOnRO: ") AndAlso s.EndsWith("Front - R&R"))
+                Assert.Empty(Dialogs)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J11_PartDetailsOpenFromThePartNumberAndTheMenuAndStockShowsPerLocation()
+        RunHosted(Sub()
+                Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "PD1234")
+                Raise(oCtl.grdPV, "OnCellContentClick", New DataGridViewCellEventArgs(4, PartRow("PD1234")))
+                MenuClick(oCtl.grdPV, PartRow("PD1234"), oCtl.MenuPartDetailsToolStripMenuItem)
+                Assert.Equal({"LORDAREL - Part Details: ", "LORDAREL - Part Details: "}, Dialogs)
+                Dim oCell As Rectangle = oCtl.grdPV.GetCellDisplayRectangle(13, PartRow("PD1234"), False)
+                Raise(oCtl.grdPV, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, oCell.X + 2, oCell.Y + 2, 0))
+                Assert.Equal("ss: 4", oCtl.grdPV.Rows(PartRow("PD1234")).Cells(13).ToolTipText)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J12_CheckedPartsGoToTheROAndFromInventory()
+        RunHosted(Sub()
+                AddHandler oCtl.GetInventoryItem, Sub(o) o.MyQOH = "3"
+                Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "PD1234")
+                WaitForROStatus()
+                oCtl.grdPV.Rows(PartRow("PD1234")).Cells(0).Value = True
+                MenuClick(oCtl.grdPV, PartRow("PD1234"), oCtl.MenuItemAddPartsToRO)
+                oCtl.grdPV.Rows(PartRow("PD1234")).Cells(0).Value = True
+                MenuClick(oCtl.grdPV, PartRow("PD1234"), oCtl.MenuItemInsertPartFromInventory)
+                Assert.Equal({"PlacePartsOnRO: BRK PD1234 x1", "InsertItemFromInventory: BRK PD1234"}, HostEvents.Where(Function(s) Not s.StartsWith("GetInventoryItem")))
+            End Sub)
+        RunHosted(Sub()
+                Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "OF100")
+                oCtl.tvwPartsViewDet.Nodes(0).Checked = True
+                Assert.Contains("DetailViewItemChecked: FIL OF100 x1", HostEvents)
+            End Sub, InteropUserControl.eOperationMode.opMod_Detail)
+    End Sub
+
+    <Fact>
+    Public Sub J13_PartsAddedToTheOrderArePricedAndConfirmed()
+        RunHosted(Sub()
+                Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "OF100")
+                oCtl.grdPV.Rows(PartRow("OF100")).Cells(0).Value = True
+                MenuClick(oCtl.grdPV, PartRow("OF100"), oCtl.MenuItemAddPartsToOrder)
+                Assert.Same(oCtl.TabOrder, oCtl.tabMain.SelectedTab)
+                MenuClick(oCtl.grdOrder, 0, oCtl.MenuItemPriceAndAvailability)
+                Assert.Equal({"3.95", "24"}, {oCtl.grdOrder.Rows(0).Cells(8).Value, oCtl.grdOrder.Rows(0).Cells(13).Value})
+                Assert.Equal(FormatCurrency(3.95), oCtl.txtOrderTotal.Text)
+                oCtl.txtPurchaseOrder.Text = "PO-7"
+                oCtl.cmdConfirm.PerformClick()
+                Assert.Matches("^OrderConfirmation: \d{6}-\d{4} FIL OF100 x1$", HostEvents.Last)
+                Assert.StartsWith("Purchase Order: Confirm Purchase Order To Store: 101", Dialogs(0))
+                Assert.StartsWith("Order: Confirmation #:", Dialogs(1))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J15_ExitSavesTheSettingsAndTellsTheHost()
+        Dim oSaved = CQInformationServerCtrl.My.MySettings.Default.CUSTOMEXPORT
+        Try
+            RunHosted(Sub()
+                    oCtl.chkCustomExportList.SetItemChecked(2, Not oCtl.chkCustomExportList.GetItemChecked(2))
+                    Dim bChecked As Boolean = oCtl.chkCustomExportList.GetItemChecked(2)
+                    Raise(oCtl.lblExit, "OnClick", EventArgs.Empty)
+                    Assert.Equal(bChecked.ToString, CQInformationServerCtrl.My.MySettings.Default.CUSTOMEXPORT(2))
+                    Assert.Equal({"ExitCatalog"}, HostEvents)
+                End Sub)
+        Finally
+            CQInformationServerCtrl.My.MySettings.Default.CUSTOMEXPORT = oSaved
+            CQInformationServerCtrl.My.MySettings.Default.Save()
+        End Try
+    End Sub
+End Class
+
+' The error paths the jobs rest on, through the control as the example host joins it.
+Public Class ErrorPathTests
+    Inherits CatalogSteps
+
+    <Fact>
+    Public Sub APartNumberWithNoMatchShowsNoItemsFound()
+        RunHosted(Sub()
+                Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "ZZ999")
+                Assert.Equal(1, oCtl.grdPV.Rows.Count)
+                Assert.Contains("No Items Found", oCtl.grdPV.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value)))
+                Assert.Empty(Dialogs)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AnAmbiguousVehicleIsAskedForTheAttributeTheServiceNames()
+        RunHosted(Sub()
+                ChooseVehicle("2005", "Ford", "F-150", "XL")
+                ClickNode(oCtl.tvwCat.Nodes(2))
+                ClickNode(oCtl.tvwCat.Nodes(2).Nodes(0))
+                Assert.Equal(WLVEH.ItemsChoiceType.driveType, oCtl.lblSelectQualifier.Tag)
+                Assert.Equal({"4WD", "RWD"}, Choices())
+                Assert.Same(oCtl.TabVehicle, oCtl.tabMain.SelectedTab)
+                Pick("4WD")
+                ClickNode(oCtl.tvwCat.Nodes(2).Nodes(0))
+                Assert.Equal({"CV8800"}, PartNumbers(oCtl.grdPV))
+                Assert.Empty(Dialogs)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AnOrderWithoutTheRequiredPurchaseOrderIsRefusedAndCanBeDismissed()
+        RunHosted(Sub()
+                oCtl.AddPartToOrderItemsSet(New PartInvItem With {.Linecode = "FIL", .Partnumber = "OF100", .QTY = 1})
+                oCtl.AddPartsToOrderGrid()
+                MenuClick(oCtl.grdOrder, 0, oCtl.MenuItemPriceAndAvailability)
+                oCtl.cmdConfirm.PerformClick()
+                Assert.Equal("ELTEFEN Order: Purchase Order Required", Dialogs.Last)
+                Assert.Empty(HostEvents)
+                Assert.Equal(1, oCtl.grdOrder.Rows.Count)
+                oCtl.cmdDismissOrder.PerformClick()
+                Assert.Equal(0, oCtl.grdOrder.Rows.Count)
+                Assert.Equal({"ExitCatalog"}, HostEvents)
+            End Sub, InteropUserControl.eOperationMode.opMod_Order)
+    End Sub
+End Class
+
+''' <summary>
+''' The steps a person takes in the control, shared by the job and error-path tests.
+''' </summary>
+Public MustInherit Class CatalogSteps
+    Inherits HostTest
+
+    Protected Function MenuNode(ByVal eMode As InteropUserControl.eMainMenuMode) As TreeNode
+        Return oCtl.tvwMainMenu.Nodes.Cast(Of TreeNode).First(Function(n) eMode.Equals(n.Tag))
+    End Function
+
+    Protected Function TabNames() As String()
+        Return oCtl.tabMain.TabPages.Cast(Of TabPage).Select(Function(t) t.Name).ToArray
+    End Function
+
+    Protected Shared Function NodeTexts(ByVal oNodes As TreeNodeCollection) As String()
+        Return oNodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray
+    End Function
+
+    Protected Shared Function PartNumbers(ByVal grd As DataGridView) As String()
+        Return grd.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Cells(4).Value IsNot Nothing).Select(Function(r) CStr(r.Cells(4).Value)).ToArray
+    End Function
+
+    Protected Function PartRow(ByVal sNumber As String) As Integer
+        Return oCtl.grdPV.Rows.Cast(Of DataGridViewRow).First(Function(r) sNumber.Equals(r.Cells(4).Value)).Index
+    End Function
+
+    ''' <summary>The values the Vehicle tab offers for the qualifier asked.</summary>
+    Protected Function Choices() As String()
+        Return oCtl.lstVehQualifiers.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray
+    End Function
+
+    ''' <summary>Picks a value in the Vehicle tab's list: select it, release the mouse button.</summary>
+    Protected Sub Pick(ByVal sText As String)
+        oCtl.lstVehQualifiers.Items.Cast(Of ListViewItem).First(Function(i) i.Text = sText).Selected = True
+        Raise(oCtl.lstVehQualifiers, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+    End Sub
+
+    ''' <summary>Opens the catalog without a vehicle, which asks for one, and picks its values.</summary>
+    Protected Sub ChooseVehicle(ByVal ParamArray sValues As String())
+        ClickNode(MenuNode(InteropUserControl.eMainMenuMode.eMainMenuMode_CAT))
+        For Each sValue As String In sValues
+            Pick(sValue)
+        Next
+    End Sub
+
+    Protected Sub Search(ByVal eMode As InteropUserControl.eMainMenuMode, ByVal sText As String)
+        ClickNode(MenuNode(eMode))
+        oCtl.txtSearch.Text = sText
+        oCtl.cmdSearch.PerformClick()
+    End Sub
+
+    ''' <summary>Right-clicks a row and picks an item of the menu that opens.</summary>
+    Protected Sub MenuClick(ByVal grd As DataGridView, ByVal iRow As Integer, ByVal oItem As ToolStripMenuItem)
+        Raise(grd, "OnCellMouseUp", New DataGridViewCellMouseEventArgs(4, iRow, 0, 0, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)))
+        Assert.True(oItem.Enabled, oItem.Text & " is not enabled")
+        oItem.PerformClick()
+        oCtl.ctnMenu.Close()
+    End Sub
+
+    ''' <summary>Waits for the control to ask the host whether a repair order is open.</summary>
+    Protected Sub WaitForROStatus()
+        Dim bAsked As Boolean = False
+        AddHandler oCtl.ROStatusOn, Sub(ByRef b As Boolean) bAsked = True
+        WaitFor(Function() bAsked)
     End Sub
 End Class
