@@ -349,7 +349,7 @@ Partial Public Class InteropUserControl
                                             Next
 
                                             If sPartnotes <> String.Empty Then
-                                                .Rows(iRow).Cells(5).Value = .Rows(iRow).Cells(5).Value & vbCrLf & sPartnotes
+                                                .Rows(iRow).Cells(5).Value = TryCast(.Rows(iRow).Tag, PartInvItem).PartDescription & vbCrLf & sPartnotes
                                             End If
                                             'PerCar QTY
                                             .Rows(iRow).Cells(16).Value = IIf(P1(i).information.perCarQuantity Is Nothing, 0, P1(i).information.perCarQuantity)

@@ -247,21 +247,6 @@ Partial Public Class InteropUserControl
     Private Sub picExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picExit.Click
         RaiseEvent CloseAndExitCatalog()
     End Sub
-    Private Sub tabMain_Selecting(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TabControlCancelEventArgs) Handles tabMain.Selecting
-
-        If DoNotActivateTab Then
-            Exit Sub
-        End If
-
-        ' Reached only for tab changes the user makes directly. The tab is already being shown and
-        ' its contents are kept, so bShowTab and bClear are both False.
-        If e.TabPage Is TabCategory Then
-            SetMainMode(eMainMenuMode.eMainMenuMode_CAT, True, False, False)
-        ElseIf e.TabPage Is TabLabour Then
-            SetMainMode(eMainMenuMode.eMainMenuMode_LAB, True, False, False)
-        End If
-
-    End Sub
 
 
     Private Sub MenuItemAddPartsToRO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemAddPartsToRO.Click

@@ -400,11 +400,11 @@ Partial Public Class InteropUserControl
                         oGrid.Rows(len).Cells(0).ReadOnly = True
                         ' The first cell of the placeholder row is replaced with a plain text cell
                         ' instead of the column's own cell type.
-                        oGrid(0, len) = New DataGridViewTextBoxCell
+                        SetTextCell(oGrid, len)
                     Case "grdLab"
                         oGrid.Rows(len).Cells(2).Value = "No Items Found"
                         oGrid.Rows(len).Cells(0).ReadOnly = True
-                        oGrid(0, len) = New DataGridViewTextBoxCell
+                        SetTextCell(oGrid, len)
                     Case Else
                 End Select
 
@@ -493,7 +493,7 @@ Partial Public Class InteropUserControl
                         grdPV.Rows(nNewRow).Cells(1).Value = Trim(sCatDesc & " " & sPosn)
                         grdPV.Rows(nNewRow).Cells(6).Value = Trim(sCatDesc & " " & sPosn)
                         grdPV.Rows(nNewRow).Cells(0).ReadOnly = True
-                        grdPV(0, nNewRow) = New DataGridViewTextBoxCell
+                        SetTextCell(grdPV, nNewRow)
                         ' The "HMrg" tag marks this row as a category header, as opposed to the
                         ' part rows added by AddPartToGrid.
                         grdPV.Rows(nNewRow).Tag = "HMrg"
@@ -689,7 +689,7 @@ Partial Public Class InteropUserControl
             grdLab.Rows(nNewRow).Cells(2).Style.Font = oFontBold
             grdLab.Rows(nNewRow).Cells(2).Value = oLaborItem.itemType.description
             grdLab.Rows(nNewRow).Cells(0).ReadOnly = True
-            grdLab(0, nNewRow) = New DataGridViewTextBoxCell
+            SetTextCell(grdLab, nNewRow)
 
             'Add the Oper Items
             If Not oLaborItem.operation Is Nothing Then
@@ -707,7 +707,7 @@ Partial Public Class InteropUserControl
                 grdLab.Rows(nNewRow).Cells(2).Style.Font = oFontBold
                 grdLab.Rows(nNewRow).Cells(2).Value = "Additional Time"
                 grdLab.Rows(nNewRow).Cells(0).ReadOnly = True
-                grdLab(0, nNewRow) = New DataGridViewTextBoxCell
+                SetTextCell(grdLab, nNewRow)
                 For i = 0 To oLaborItem.additional.Length - 1
                     ' From here on, nNewRow points at the "Additional Time" header, so its rows
                     ' are tied to that header and not to the item-type header.
@@ -722,7 +722,7 @@ Partial Public Class InteropUserControl
                 grdLab.Rows(nNewRow).Cells(2).Value = "Combinations"
                 grdLab.Rows(nNewRow).DefaultCellStyle.BackColor = Color.FromArgb(250, 247, 182)
                 grdLab.Rows(nNewRow).Cells(0).ReadOnly = True
-                grdLab(0, nNewRow) = New DataGridViewTextBoxCell
+                SetTextCell(grdLab, nNewRow)
                 For i = 0 To oLaborItem.combination.Length - 1
                     AddLaborToGrid(grdLab.Rows(nNewRow).Cells(2).Value, Nothing, oLaborItem.combination(i), eItemType.eItemType_COMBINATION)
                 Next
@@ -732,6 +732,16 @@ Partial Public Class InteropUserControl
             DisplayErrorMessage(ex.Message.ToString)
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' Gives a text-only row a plain text cell in column 0 in place of the column's check box cell.
+    ''' Where the grid inserts the new cell instead of replacing the old one, the old one is taken
+    ''' out, so the row keeps one cell per column.
+    ''' </summary>
+    Private Sub SetTextCell(ByVal oGrid As DataGridView, ByVal iRow As Integer)
+        oGrid(0, iRow) = New DataGridViewTextBoxCell
+        If oGrid.Rows(iRow).Cells.Count > oGrid.ColumnCount Then oGrid.Rows(iRow).Cells.RemoveAt(1)
     End Sub
 
 #End Region

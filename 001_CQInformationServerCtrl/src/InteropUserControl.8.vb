@@ -57,7 +57,7 @@ Partial Public Class InteropUserControl
         grdPV.Rows(lRowId).Cells(0).ReadOnly = True
         ' Putting a plain text box cell in column 0 gives this text-only row no column-0 control
         ' of its own.
-        grdPV.Item(0, lRowId) = New DataGridViewTextBoxCell
+        SetTextCell(grdPV, lRowId)
         grdPV.Rows(lRowId).Tag = "HMrg"
       Else
         ' A regular item gets no banner row. The other two types first add a tinted row naming
@@ -69,6 +69,7 @@ Partial Public Class InteropUserControl
             grdPV.Rows(lRowId).DefaultCellStyle.BackColor = System.Drawing.Color.FromArgb(210, 230, 244)
             grdPV.Rows(lRowId).Cells(1).Value = "Alternate  to " & MainPart.line & " " & MainPart.number
             grdPV.Rows(lRowId).Cells(6).Value = "Alternate  to " & MainPart.line & " " & MainPart.number
+            SetTextCell(grdPV, lRowId)
             grdPV.Rows(lRowId).Tag = "HMrg"
           Case ePartType.ePartType_SUPERSESSION
 
@@ -76,6 +77,7 @@ Partial Public Class InteropUserControl
             grdPV.Rows(lRowId).DefaultCellStyle.BackColor = System.Drawing.Color.FromArgb(240, 219, 210)
             grdPV.Rows(lRowId).Cells(1).Value = "Supersession to " & MainPart.line & " " & MainPart.number
             grdPV.Rows(lRowId).Cells(6).Value = "Supersession to " & MainPart.line & " " & MainPart.number
+            SetTextCell(grdPV, lRowId)
             grdPV.Rows(lRowId).Tag = "HMrg"
         End Select
 
@@ -227,7 +229,7 @@ Partial Public Class InteropUserControl
         grdPV.Rows(lRowId).Cells(1).Value = IIf(PassDesc Is Nothing, "N/A", PassDesc)
         grdPV.Rows(lRowId).Cells(6).Value = IIf(PassDesc Is Nothing, "N/A", PassDesc)
         grdPV.Rows(lRowId).Cells(0).ReadOnly = True
-        grdPV.Item(0, lRowId) = New DataGridViewTextBoxCell
+        SetTextCell(grdPV, lRowId)
         grdPV.Rows(lRowId).Tag = "HMrg"
       End If
 
@@ -238,7 +240,7 @@ Partial Public Class InteropUserControl
         grdPV.Rows(lRowId).Cells(1).Value = sNote
         grdPV.Rows(lRowId).Cells(6).Value = sNote
         grdPV.Rows(lRowId).Cells(0).ReadOnly = True
-        grdPV.Item(0, lRowId) = New DataGridViewTextBoxCell
+        SetTextCell(grdPV, lRowId)
         grdPV.Rows(lRowId).Tag = "HMrg"
 
         ' oFontBold must be set before parts are added for the note row to appear bold.

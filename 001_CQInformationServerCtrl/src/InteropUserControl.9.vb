@@ -664,6 +664,19 @@ Partial Public Class InteropUserControl
 
     Private Sub tabMain_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tabMain.SelectedIndexChanged
 
+        If DoNotActivateTab Then
+            Exit Sub
+        End If
+
+        ' Reached only for tab changes the user makes directly, once the tab control has made the
+        ' change, so the mode may remove pages or choose another tab. The tab is already shown and
+        ' its contents are kept, so bShowTab and bClear are both False.
+        If tabMain.SelectedTab Is TabCategory Then
+            SetMainMode(eMainMenuMode.eMainMenuMode_CAT, True, False, False)
+        ElseIf tabMain.SelectedTab Is TabLabour Then
+            SetMainMode(eMainMenuMode.eMainMenuMode_LAB, True, False, False)
+        End If
+
     End Sub
 
     Private Sub grdLab_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles grdLab.CellBeginEdit

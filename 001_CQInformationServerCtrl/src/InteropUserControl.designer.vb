@@ -371,7 +371,6 @@ Partial Class InteropUserControl
         Me.cmdApplySettings.TabIndex = 1
         Me.cmdApplySettings.Text = "Apply"
         Me.cmdApplySettings.UseVisualStyleBackColor = True
-        Me.cmdApplySettings.Visible = False
         '
         'GroupBox1
         '

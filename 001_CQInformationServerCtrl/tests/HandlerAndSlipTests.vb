@@ -45,7 +45,8 @@ Public Class HandlerAndSlipTests
                     oCtl.chkPreserveColPos.Checked = True
                     oCtl.chkUsePartsDesc.Checked = True
                     oCtl.chkCustomExportList.SetItemChecked(2, True)
-                    Raise(oCtl.cmdApplySettings, "OnClick", EventArgs.Empty)
+                    Assert.True(oCtl.cmdApplySettings.Visible)
+                    oCtl.cmdApplySettings.PerformClick()
                     ' Customer price and QOH (DALLANOR) shown, CQ list and cost hidden.
                     Assert.True(oCtl.grdPV.Columns(10).Visible And oCtl.grdPV.Columns(12).Visible)
                     Assert.False(oCtl.grdPV.Columns(7).Visible Or oCtl.grdPV.Columns(8).Visible)
@@ -68,7 +69,11 @@ Public Class HandlerAndSlipTests
     Public Sub AlternateAndSupersessionRowsAreLabelledSo()
         RunHosted(Sub()
                 Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "PD1234")
-                Assert.StartsWith("Alternate ", CStr(oCtl.grdPV.Rows(PartRow("PD1234M") - 1).Cells(1).Value))
+                Dim oBanner As DataGridViewRow = oCtl.grdPV.Rows(PartRow("PD1234M") - 1)
+                Assert.StartsWith("Alternate ", CStr(oBanner.Cells(1).Value))
+                ' A text row: no check box, and one cell per column.
+                Assert.IsType(Of DataGridViewTextBoxCell)(oBanner.Cells(0))
+                Assert.Equal(oCtl.grdPV.ColumnCount, oBanner.Cells.Count)
                 Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "PD2210")
                 Assert.StartsWith("Supersession ", CStr(oCtl.grdPV.Rows(PartRow("PD2210A") - 1).Cells(1).Value))
             End Sub)
@@ -83,6 +88,7 @@ Public Class HandlerAndSlipTests
                 Dim sText As String = oCtl.grdOrder.Rows(0).Cells(5).Value
                 ' The parts grid now shows another part in its first row.
                 Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "SK1000")
+                MenuClick(oCtl.grdOrder, 0, oCtl.MenuItemPriceAndAvailability)
                 MenuClick(oCtl.grdOrder, 0, oCtl.MenuItemPriceAndAvailability)
                 Assert.Equal(sText & vbCrLf & "Includes wear sensors and hardware" & vbCrLf, oCtl.grdOrder.Rows(0).Cells(5).Value)
             End Sub)

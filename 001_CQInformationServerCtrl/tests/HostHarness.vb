@@ -120,7 +120,7 @@ Public MustInherit Class HostTest
     End Sub
 
     Private Sub oCtl_PlaceLabourOnRO(ByVal oSet As LabItemsSet) Handles oCtl.PlaceLabourOnRO
-        HostEvents.Add("PlaceLabourOnRO: " & String.Join(", ", oSet.GetLabourItemsCol.Cast(Of LabItem).Select(Function(o) o.Operation)))
+        HostEvents.Add("PlaceLabourOnRO: " & String.Join(", ", oSet.GetLabourItemsCol.Cast(Of LabItem).Select(Function(o) o.Operation & " skill " & o.Skill)))
     End Sub
 
     Private Sub oCtl_InsertItemFromInventory(ByVal oItem As PartInvItem) Handles oCtl.InsertItemFromInventory

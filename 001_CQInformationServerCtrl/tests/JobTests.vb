@@ -35,9 +35,11 @@ Public Class JobTests
     Public Sub J3_EachModeShowsItsTabsAndAMenuClickPaintsItsNodeAndOpensItsPanel()
         RunHosted(Sub()
                 Assert.Equal({"TabVehicle", "TabCategory", "TabLabour", "TabOrder"}, TabNames())
-                oCtl.tabMain.SelectedTab = oCtl.TabLabour
+                ClickTab(oCtl.TabLabour)
                 Assert.Equal(Color.FromArgb(204, 219, 232), MenuNode(InteropUserControl.eMainMenuMode.eMainMenuMode_LAB).BackColor)
+                ' No vehicle yet: the Vehicle tab is chosen, in the strip and on screen.
                 Assert.Same(oCtl.TabVehicle, oCtl.tabMain.SelectedTab)
+                Assert.True(oCtl.TabVehicle.Visible And Not oCtl.TabLabour.Visible)
                 ClickNode(MenuNode(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART))
                 Assert.Same(oCtl.TabCategory, oCtl.tabMain.SelectedTab)
                 Assert.Equal("Search Part Numbers", oCtl.lblCatInfoSel.Text)
@@ -101,6 +103,11 @@ Public Class JobTests
                 Dim iDiagram As Integer = oCtl.grdVehInfo.Rows.Cast(Of DataGridViewRow).First(Function(r) "42".Equals(r.Cells(0).Value)).Index
                 Raise(oCtl.grdVehInfo, "OnCellContentClick", New DataGridViewCellEventArgs(0, iDiagram))
                 Assert.Equal({"LORDAREL - Part Details: "}, Dialogs)
+                ' From the Vehicle Information tab to the Labour tab, which takes that tab away.
+                ClickTab(oCtl.TabVehInfo)
+                ClickTab(oCtl.TabLabour)
+                Assert.Same(oCtl.TabLabour, oCtl.tabMain.SelectedTab)
+                Assert.Equal({"Brakes", "Engine Maintenance"}, NodeTexts(oCtl.tvwLab.Nodes))
             End Sub)
     End Sub
 
@@ -154,7 +161,7 @@ Public Class JobTests
                 WaitForROStatus()
                 oCtl.grdLab.Rows(1).Cells(0).Value = True
                 MenuClick(oCtl.grdLab, 1, oCtl.MenuItemAddLabourToRO)
-                Assert.Contains(HostEvents, Function(s) s.StartsWith("PlaceLabourOnRO: ") AndAlso s.EndsWith("Front - R&R"))
+                Assert.Contains("PlaceLabourOnRO: Disc Brake Pads Replace Front - R&R skill B", HostEvents)
                 Assert.Empty(Dialogs)
             End Sub)
     End Sub
@@ -317,6 +324,12 @@ Public MustInherit Class CatalogSteps
         For Each sValue As String In sValues
             Pick(sValue)
         Next
+    End Sub
+
+    ''' <summary>Clicks a tab of the tab strip.</summary>
+    Protected Sub ClickTab(ByVal oTab As TabPage)
+        Dim oRect As Rectangle = oCtl.tabMain.GetTabRect(oCtl.tabMain.TabPages.IndexOf(oTab))
+        Raise(oCtl.tabMain, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, oRect.X + 5, oRect.Y + 5, 0))
     End Sub
 
     Protected Sub Search(ByVal eMode As InteropUserControl.eMainMenuMode, ByVal sText As String)

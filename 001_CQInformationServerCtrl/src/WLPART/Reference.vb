@@ -216,25 +216,6 @@ Namespace WLPART
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42"),  _
      System.SerializableAttribute(),  _
      System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://ws.lordarel.com/2006/types/part")>  _
-    Public Enum LaborSkill
-        
-        '''<remarks/>
-        A
-        
-        '''<remarks/>
-        B
-        
-        '''<remarks/>
-        C
-        
-        '''<remarks/>
-        D
-    End Enum
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42"),  _
-     System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://ws.lordarel.com/2006/types/part")>  _
     Public Enum LocationType
         
         '''<remarks/>
@@ -524,7 +505,7 @@ Namespace WLPART
         
         Private typeField As String
         
-        Private skillField As LaborSkill
+        Private skillField As String
         
         Private laborField As Decimal
         
@@ -553,7 +534,7 @@ Namespace WLPART
         End Property
         
         '''<remarks/>
-        Public Property skill() As LaborSkill
+        Public Property skill() As String
             Get
                 Return Me.skillField
             End Get
