@@ -61,7 +61,19 @@ Module Program
         Print("InsertItemFromInventory", oPartItem)
     End Sub
 
+    ''' <summary>
+    ''' The host's own stock, inventory.txt beside the program: a line a part, with its line code, part
+    ''' number, quantity on hand, cost, customer price, list price and sales class.
+    ''' </summary>
+    Private ReadOnly aInventory As String() = IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "inventory.txt"))
+
     Private Sub oCtrl_GetInventoryItem(ByVal oPartItem As PartInvItem) Handles oCtrl.GetInventoryItem
+        For Each sLine As String In aInventory
+            Dim a() As String = sLine.Split(","c)
+            If a(0) = oPartItem.Linecode AndAlso a(1) = oPartItem.Partnumber Then
+                oPartItem.MyQOH = a(2) : oPartItem.Cost = a(3) : oPartItem.CustPrice = a(4) : oPartItem.ListPrice = a(5) : oPartItem.SalesClass = a(6)
+            End If
+        Next
         Print("GetInventoryItem", oPartItem)
     End Sub
 
