@@ -12,34 +12,34 @@ Module ComRegistration
     ' SETCLIENTSITEFIRST 131072
     Private Const MiscStatusValue As Integer = 131473
 
-    Friend Sub RegisterControl(ByVal t As Type)
-        Using key As RegistryKey = Registry.ClassesRoot.CreateSubKey("CLSID\" & t.GUID.ToString("B"))
-            key.CreateSubKey("Control").Close()
-            Using misc As RegistryKey = key.CreateSubKey("MiscStatus")
-                misc.SetValue("", MiscStatusValue.ToString)
+    Friend Sub RegisterControl(ByVal oType As Type)
+        Using oKey As RegistryKey = Registry.ClassesRoot.CreateSubKey("CLSID\" & oType.GUID.ToString("B"))
+            oKey.CreateSubKey("Control").Close()
+            Using oMisc As RegistryKey = oKey.CreateSubKey("MiscStatus")
+                oMisc.SetValue("", MiscStatusValue.ToString)
             End Using
-            Using tlb As RegistryKey = key.CreateSubKey("TypeLib")
-                tlb.SetValue("", Marshal.GetTypeLibGuidForAssembly(t.Assembly).ToString("B"))
+            Using oTlb As RegistryKey = oKey.CreateSubKey("TypeLib")
+                oTlb.SetValue("", Marshal.GetTypeLibGuidForAssembly(oType.Assembly).ToString("B"))
             End Using
-            Using ver As RegistryKey = key.CreateSubKey("Version")
-                Dim v As Version = t.Assembly.GetName.Version
-                ver.SetValue("", v.Major & "." & v.Minor)
+            Using oVer As RegistryKey = oKey.CreateSubKey("Version")
+                Dim oVersion As Version = oType.Assembly.GetName.Version
+                oVer.SetValue("", oVersion.Major & "." & oVersion.Minor)
             End Using
             ' The assembly is found through its path, so it need not be in the GAC.
-            Using inproc As RegistryKey = key.CreateSubKey("InprocServer32")
-                inproc.SetValue("CodeBase", t.Assembly.CodeBase)
+            Using oInproc As RegistryKey = oKey.CreateSubKey("InprocServer32")
+                oInproc.SetValue("CodeBase", oType.Assembly.CodeBase)
             End Using
         End Using
     End Sub
 
-    Friend Sub UnregisterControl(ByVal t As Type)
-        Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey("CLSID\" & t.GUID.ToString("B"), True)
-            If key Is Nothing Then Return
-            For Each name As String In New String() {"Control", "MiscStatus", "TypeLib", "Version"}
-                key.DeleteSubKeyTree(name, False)
+    Friend Sub UnregisterControl(ByVal oType As Type)
+        Using oKey As RegistryKey = Registry.ClassesRoot.OpenSubKey("CLSID\" & oType.GUID.ToString("B"), True)
+            If oKey Is Nothing Then Return
+            For Each sName As String In New String() {"Control", "MiscStatus", "TypeLib", "Version"}
+                oKey.DeleteSubKeyTree(sName, False)
             Next
-            Using inproc As RegistryKey = key.OpenSubKey("InprocServer32", True)
-                If inproc IsNot Nothing Then inproc.DeleteValue("CodeBase", False)
+            Using oInproc As RegistryKey = oKey.OpenSubKey("InprocServer32", True)
+                If oInproc IsNot Nothing Then oInproc.DeleteValue("CodeBase", False)
             End Using
         End Using
     End Sub

@@ -525,11 +525,9 @@ Partial Public Class InteropUserControl
 
     ''' <summary>
     ''' Shows the value the user picked for a qualifier (text and id Tag of its label) and takes the
-    ''' qualifier out of the missing-qualifier queue. With bReset the labels from this level on are
-    ''' cleared first.
+    ''' qualifier out of the missing-qualifier queue.
     ''' </summary>
     Private Sub SetUIVehCredentials(ByVal bReset As Boolean, ByVal oVehQ As CQInformationServerCtrl.WLVEH.ItemsChoiceType, ByVal vQName As String, ByVal vItemId As String)
-        If bReset Then ResetQualifiersControls(GetAttributeByName(oVehQ.ToString))
         SetVehQuailifier(oVehQ, vQName, vItemId)
         RemoveFromMissingVehQualCol(GetAttributeByName(oVehQ.ToString))
     End Sub

@@ -286,12 +286,11 @@ ProcCopyVehItems:
 
     ''' <summary>
     ''' Appends one qualifier (element name and value at the same index) to the vehicle, creating
-    ''' the vehicle if there is none. An empty value is no qualifier and is not added. New arrays
-    ''' are built, so a vehicle sharing the old arrays keeps them as they were.
+    ''' the vehicle if there is none. New arrays are built, so a vehicle sharing the old arrays keeps
+    ''' them as they were.
     ''' </summary>
     Friend Sub AddVehicleQualifier(ByVal oVehQ As WLVEH.ItemsChoiceType, ByVal sValue As String, ByRef oVeh As WLVEH.Vehicle)
         Dim n As Integer = 0
-        If sValue = "" Then Exit Sub
         If oVeh Is Nothing Then oVeh = New WLVEH.Vehicle
         If Not oVeh.Items Is Nothing Then n = oVeh.Items.Length
         ReDim Preserve oVeh.Items(n)

@@ -35,9 +35,6 @@ Partial Public Class InteropUserControl
                     'Ensure Proper vehicle spec selection
                     If (_Devmode = True) Then
                         AddVehicleQualifier(WLVEH.ItemsChoiceType.submodel, Me.lstVehQualifiers.SelectedItems(0).Tag, _oVehicle)
-                        ' Only in dev mode is submodel taken out of the missing-qualifier
-                        ' collection. Otherwise the check after the Select can still ask for
-                        ' it again.
                         RemoveFromMissingVehQualCol(CQInformationServerCtrl.WLVEH.ACESAttribute.submodel)
                         Me.FormatMajorMinorAttributes(_oVehicle, Nothing, False)
                         oVehS.findVehicleSpecificationsAsync(_oVehicle)

@@ -305,7 +305,8 @@ Partial Public Class InteropUserControl
     ''' when the user chose to keep them.
     ''' </summary>
     Private Sub InitializePartsGrid()
-        Dim i, iPos, iEnd As Integer
+        Dim i, iPos As Integer
+        Dim oCol As DataGridViewColumn
         Try
             InitGrid = True
             AddPartsGridColumns(grdPV)
@@ -314,14 +315,18 @@ Partial Public Class InteropUserControl
                     grdPV.Columns(i).Width = CInt(My.Settings.PARTSVIEWCOLWIDTH(i))
                 Next
             End If
-            ' Each column, in rising order of its saved position, moves to the end. .NET takes no
-            ' DisplayIndex past the last place; Mono re-sorts the columns by the value, and a value
-            ' equal to another column's leaves their order to chance, so it needs one past all.
+            ' Each column, in rising order of its saved position, goes to the end of the display
+            ' order: it is taken out and put back at its own index with the last place, which no
+            ' other column holds, so no two columns ever share a DisplayIndex.
             If My.Settings.PRESERVECOLPOS AndAlso My.Settings.PARTSVIEWCOLPOS IsNot Nothing Then
-                iEnd = IIf(Type.GetType("Mono.Runtime") Is Nothing, grdPV.Columns.Count - 1, Integer.MaxValue)
                 For iPos = 0 To grdPV.Columns.Count - 1
                     i = My.Settings.PARTSVIEWCOLPOS.IndexOf(CStr(iPos))
-                    If i >= 0 AndAlso i < grdPV.Columns.Count Then grdPV.Columns(i).DisplayIndex = iEnd
+                    If i >= 0 AndAlso i < grdPV.Columns.Count Then
+                        oCol = grdPV.Columns(i)
+                        grdPV.Columns.RemoveAt(i)
+                        oCol.DisplayIndex = grdPV.Columns.Count
+                        grdPV.Columns.Insert(i, oCol)
+                    End If
                 Next
             End If
         Catch ex As Exception
@@ -428,6 +433,9 @@ Partial Public Class InteropUserControl
         DisableContextMenuItems()
         If e.Button = Windows.Forms.MouseButtons.Right And grdPV.Rows.Count > 0 And e.RowIndex >= 0 And e.ColumnIndex >= 0 Then
             grdPV.Rows(e.RowIndex).Cells(e.ColumnIndex).ContextMenuStrip = Me.ctnMenu
+            ' The menu's part actions read SelectedRows: the clicked cell becomes the current one,
+            ' which selects its row alone (selecting a cell alone leaves the row out under Mono).
+            grdPV.CurrentCell = grdPV.Rows(e.RowIndex).Cells(e.ColumnIndex)
             grdPV.Rows(e.RowIndex).Cells(4).Selected = True
             grdPV.Rows(e.RowIndex).Cells(e.ColumnIndex).Selected = True
             Me.MenuItemAddLabourToRO.Text = "Place Selected " & _LaborString_US_CAN & " On RO"

@@ -1,6 +1,4 @@
-Imports CQInformationServerCtrl
 Imports CQInformationServerCtrl.WLVEH
-Imports Xunit
 
 ' The handlers joined for the VehicleOld combos (J16) and the settings' Apply (J14), and the mended
 ' slips a job shows, through the control as the example host joins it.
@@ -68,6 +66,7 @@ Public Class HandlerAndSlipTests
     <Fact>
     Public Sub AlternateAndSupersessionRowsAreLabelledSo()
         RunHosted(Sub()
+                ChooseVehicle("2005", "Ford", "Focus", "SE")
                 Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "PD1234")
                 Dim oBanner As DataGridViewRow = oCtl.grdPV.Rows(PartRow("PD1234M") - 1)
                 Assert.StartsWith("Alternate ", CStr(oBanner.Cells(1).Value))
@@ -82,12 +81,14 @@ Public Class HandlerAndSlipTests
     <Fact>
     Public Sub PriceAndAvailabilityAddsThePartNoteToTheOrderRowsOwnText()
         RunHosted(Sub()
+                ChooseVehicle("2005", "Ford", "Focus", "SE")
                 Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "PD1234")
                 oCtl.grdPV.Rows(PartRow("PD1234")).Cells(0).Value = True
                 MenuClick(oCtl.grdPV, PartRow("PD1234"), oCtl.MenuItemAddPartsToOrder)
                 Dim sText As String = oCtl.grdOrder.Rows(0).Cells(5).Value
                 ' The parts grid now shows another part in its first row.
                 Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "SK1000")
+                ClickTab(oCtl.TabOrder)
                 MenuClick(oCtl.grdOrder, 0, oCtl.MenuItemPriceAndAvailability)
                 MenuClick(oCtl.grdOrder, 0, oCtl.MenuItemPriceAndAvailability)
                 Assert.Equal(sText & vbCrLf & "Includes wear sensors and hardware" & vbCrLf, oCtl.grdOrder.Rows(0).Cells(5).Value)

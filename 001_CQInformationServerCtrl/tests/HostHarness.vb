@@ -1,8 +1,6 @@
 Imports System.Net
 Imports System.Reflection
 Imports System.Threading
-Imports CQInformationServerCtrl
-Imports Xunit
 
 ' The control as the example host joins it: a form holding it, signed in through InitClientCredential,
 ' against the web services' stand-in (stubs/CatalogService) started here on 127.0.0.1. Each test runs
@@ -94,6 +92,7 @@ Public MustInherit Class HostTest
     End Sub
 
     Protected Shared Sub ClickNode(ByVal oNode As TreeNode)
+        Assert.True(oNode.TreeView.Visible, oNode.TreeView.Name & " is not shown")
         Raise(oNode.TreeView, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(oNode, MouseButtons.Left, 1, 0, 0))
     End Sub
 

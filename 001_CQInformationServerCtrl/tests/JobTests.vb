@@ -1,7 +1,4 @@
-Imports CQInformationServerCtrl
-Imports Xunit
-
-' One test a job (shared/JOBS.md), through the control as the example host joins it.
+' One test a job, through the control as the example host joins it.
 Public Class JobTests
     Inherits CatalogSteps
 
@@ -80,7 +77,7 @@ Public Class JobTests
                 Assert.Equal({"2005", "Ford", "Focus", "SE"}, {oCtl.lblYr.Text, oCtl.lblMk.Text, oCtl.lblMd.Text, oCtl.lblSubMd.Text})
                 Assert.Contains(HostEvents, Function(s) s.StartsWith("VehicleDescChanged: 2005 Ford Focus SE"))
                 Assert.Same(oCtl.TabCategory, oCtl.tabMain.SelectedTab)
-                oCtl.tabMain.SelectedTab = oCtl.TabVehicle
+                ClickTab(oCtl.TabVehicle)
                 Raise(oCtl.lblMd, "OnClick", EventArgs.Empty)
                 Assert.Equal({"F-150", "Focus"}, Choices())
                 oCtl.cmdResetVehicle.PerformClick()
@@ -100,11 +97,13 @@ Public Class JobTests
                 Assert.Equal({"PD1234", "PD1234M", "PD2210", "PD2210A"}, PartNumbers(oCtl.grdPV))
                 Assert.Contains("GetInventoryItem: BRK PD1234", HostEvents)
                 Assert.Contains(oCtl.TabVehInfo, oCtl.tabMain.TabPages.Cast(Of TabPage))
+                ' The diagram's link opens in the part-details window (Mono's browser keeps no address).
                 Dim iDiagram As Integer = oCtl.grdVehInfo.Rows.Cast(Of DataGridViewRow).First(Function(r) "42".Equals(r.Cells(0).Value)).Index
+                Assert.Matches("^http://127\.0\.0\.1:\d+/diagrams\?view=system&id=42$", oCtl.grdVehInfo.Rows(iDiagram).Cells(0).Tag.uri)
+                ClickTab(oCtl.TabVehInfo)
                 Raise(oCtl.grdVehInfo, "OnCellContentClick", New DataGridViewCellEventArgs(0, iDiagram))
                 Assert.Equal({"LORDAREL - Part Details: "}, Dialogs)
                 ' From the Vehicle Information tab to the Labour tab, which takes that tab away.
-                ClickTab(oCtl.TabVehInfo)
                 ClickTab(oCtl.TabLabour)
                 Assert.Same(oCtl.TabLabour, oCtl.tabMain.SelectedTab)
                 Assert.Equal({"Brakes", "Engine Maintenance"}, NodeTexts(oCtl.tvwLab.Nodes))
@@ -142,6 +141,7 @@ Public Class JobTests
     <Fact>
     Public Sub J9_PartNumberAndInterchangeSearchesListTheParts()
         RunHosted(Sub()
+                ChooseVehicle("2005", "Ford", "Focus", "SE")
                 Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "PD1234")
                 Assert.Equal({"PD1234", "PD1234M", "PD1234M"}, PartNumbers(oCtl.grdPV))
                 Search(InteropUserControl.eMainMenuMode.eMainMenuMode_INTER, "PH3614")
@@ -169,10 +169,19 @@ Public Class JobTests
     <Fact>
     Public Sub J11_PartDetailsOpenFromThePartNumberAndTheMenuAndStockShowsPerLocation()
         RunHosted(Sub()
+                ChooseVehicle("2005", "Ford", "Focus", "SE")
                 Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "PD1234")
+                ' A part with an image opens it from its part number; one without shows nothing there.
                 Raise(oCtl.grdPV, "OnCellContentClick", New DataGridViewCellEventArgs(4, PartRow("PD1234")))
-                MenuClick(oCtl.grdPV, PartRow("PD1234"), oCtl.MenuPartDetailsToolStripMenuItem)
+                Raise(oCtl.grdPV, "OnCellContentClick", New DataGridViewCellEventArgs(4, PartRow("PD1234M")))
+                Assert.Single(Dialogs)
+                ' Its details open from the menu, on the page built for its row (Mono's browser keeps no page).
+                MenuClick(oCtl.grdPV, PartRow("PD1234M"), oCtl.MenuPartDetailsToolStripMenuItem)
                 Assert.Equal({"LORDAREL - Part Details: ", "LORDAREL - Part Details: "}, Dialogs)
+                Dim sPage As String = GetType(InteropUserControl).GetMethod("BuildPartDetailHTML", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oCtl, {"Part Information", oCtl.CreatePartItemFromGrid(oCtl.grdPV.SelectedRows(0).Index)})
+                Assert.Contains("<td><font face='Arial'size='2'>PD1234M</td>", sPage)
+                Assert.Contains("<font face='Arial'size='2'>44.99</td>", sPage)
+                Assert.Contains("<font face='Arial'size='2'>24.10</td>", sPage)
                 Dim oCell As Rectangle = oCtl.grdPV.GetCellDisplayRectangle(13, PartRow("PD1234"), False)
                 Raise(oCtl.grdPV, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, oCell.X + 2, oCell.Y + 2, 0))
                 Assert.Equal("ss: 4", oCtl.grdPV.Rows(PartRow("PD1234")).Cells(13).ToolTipText)
@@ -183,16 +192,21 @@ Public Class JobTests
     Public Sub J12_CheckedPartsGoToTheROAndFromInventory()
         RunHosted(Sub()
                 AddHandler oCtl.GetInventoryItem, Sub(o) o.MyQOH = "3"
+                ChooseVehicle("2005", "Ford", "Focus", "SE")
                 Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "PD1234")
                 WaitForROStatus()
                 oCtl.grdPV.Rows(PartRow("PD1234")).Cells(0).Value = True
                 MenuClick(oCtl.grdPV, PartRow("PD1234"), oCtl.MenuItemAddPartsToRO)
                 oCtl.grdPV.Rows(PartRow("PD1234")).Cells(0).Value = True
                 MenuClick(oCtl.grdPV, PartRow("PD1234"), oCtl.MenuItemInsertPartFromInventory)
-                Assert.Equal({"PlacePartsOnRO: BRK PD1234 x1", "InsertItemFromInventory: BRK PD1234"}, HostEvents.Where(Function(s) Not s.StartsWith("GetInventoryItem")))
+                Assert.Equal({"PlacePartsOnRO: BRK PD1234 x1", "InsertItemFromInventory: BRK PD1234"}, HostEvents.Where(Function(s) s.Contains("RO") Or s.Contains("Insert")))
             End Sub)
         RunHosted(Sub()
-                Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "OF100")
+                ' Detail mode has no menu: the vehicle from the Catalog tab, the part by keyword.
+                ChooseVehicle("2005", "Ford", "Focus", "SE")
+                oCtl.txtSearch.Text = "Oil"
+                oCtl.cmdSearch.PerformClick()
+                ClickNode(oCtl.tvwCat.Nodes(0))
                 oCtl.tvwPartsViewDet.Nodes(0).Checked = True
                 Assert.Contains("DetailViewItemChecked: FIL OF100 x1", HostEvents)
             End Sub, InteropUserControl.eOperationMode.opMod_Detail)
@@ -201,16 +215,21 @@ Public Class JobTests
     <Fact>
     Public Sub J13_PartsAddedToTheOrderArePricedAndConfirmed()
         RunHosted(Sub()
-                Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "OF100")
-                oCtl.grdPV.Rows(PartRow("OF100")).Cells(0).Value = True
-                MenuClick(oCtl.grdPV, PartRow("OF100"), oCtl.MenuItemAddPartsToOrder)
-                Assert.Same(oCtl.TabOrder, oCtl.tabMain.SelectedTab)
+                ChooseVehicle("2005", "Ford", "Focus", "SE")
+                ' The same part added twice is one order line of quantity 2.
+                For i As Integer = 1 To 2
+                    Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "OF100")
+                    oCtl.grdPV.Rows(PartRow("OF100")).Cells(0).Value = True
+                    MenuClick(oCtl.grdPV, PartRow("OF100"), oCtl.MenuItemAddPartsToOrder)
+                    Assert.Same(oCtl.TabOrder, oCtl.tabMain.SelectedTab)
+                Next
+                Assert.Equal(1, oCtl.grdOrder.Rows.Count)
                 MenuClick(oCtl.grdOrder, 0, oCtl.MenuItemPriceAndAvailability)
                 Assert.Equal({"3.95", "24"}, {oCtl.grdOrder.Rows(0).Cells(8).Value, oCtl.grdOrder.Rows(0).Cells(13).Value})
-                Assert.Equal(FormatCurrency(3.95), oCtl.txtOrderTotal.Text)
+                Assert.Equal(FormatCurrency(7.9), oCtl.txtOrderTotal.Text)
                 oCtl.txtPurchaseOrder.Text = "PO-7"
                 oCtl.cmdConfirm.PerformClick()
-                Assert.Matches("^OrderConfirmation: \d{6}-\d{4} FIL OF100 x1$", HostEvents.Last)
+                Assert.Matches("^OrderConfirmation: \d{6}-\d{4} FIL OF100 x2(\.00)?$", HostEvents.Last)
                 Assert.StartsWith("Purchase Order: Confirm Purchase Order To Store: 101", Dialogs(0))
                 Assert.StartsWith("Order: Confirmation #:", Dialogs(1))
             End Sub)
@@ -221,6 +240,7 @@ Public Class JobTests
         Dim oSaved = CQInformationServerCtrl.My.MySettings.Default.CUSTOMEXPORT
         Try
             RunHosted(Sub()
+                    ClickNode(MenuNode(InteropUserControl.eMainMenuMode.eMainMenuMode_SETT))
                     oCtl.chkCustomExportList.SetItemChecked(2, Not oCtl.chkCustomExportList.GetItemChecked(2))
                     Dim bChecked As Boolean = oCtl.chkCustomExportList.GetItemChecked(2)
                     Raise(oCtl.lblExit, "OnClick", EventArgs.Empty)
@@ -241,6 +261,7 @@ Public Class ErrorPathTests
     <Fact>
     Public Sub APartNumberWithNoMatchShowsNoItemsFound()
         RunHosted(Sub()
+                ChooseVehicle("2005", "Ford", "Focus", "SE")
                 Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "ZZ999")
                 Assert.Equal(1, oCtl.grdPV.Rows.Count)
                 Assert.Contains("No Items Found", oCtl.grdPV.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value)))
@@ -318,9 +339,9 @@ Public MustInherit Class CatalogSteps
         Raise(oCtl.lstVehQualifiers, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
     End Sub
 
-    ''' <summary>Opens the catalog without a vehicle, which asks for one, and picks its values.</summary>
+    ''' <summary>Opens the Catalog tab without a vehicle, which asks for one, and picks its values.</summary>
     Protected Sub ChooseVehicle(ByVal ParamArray sValues As String())
-        ClickNode(MenuNode(InteropUserControl.eMainMenuMode.eMainMenuMode_CAT))
+        ClickTab(oCtl.TabCategory)
         For Each sValue As String In sValues
             Pick(sValue)
         Next
@@ -336,10 +357,12 @@ Public MustInherit Class CatalogSteps
         ClickNode(MenuNode(eMode))
         oCtl.txtSearch.Text = sText
         oCtl.cmdSearch.PerformClick()
+        Assert.Same(oCtl.TabCategory, oCtl.tabMain.SelectedTab)
     End Sub
 
     ''' <summary>Right-clicks a row and picks an item of the menu that opens.</summary>
     Protected Sub MenuClick(ByVal grd As DataGridView, ByVal iRow As Integer, ByVal oItem As ToolStripMenuItem)
+        Assert.True(grd.Visible, grd.Name & " is not shown")
         Raise(grd, "OnCellMouseUp", New DataGridViewCellMouseEventArgs(4, iRow, 0, 0, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)))
         Assert.True(oItem.Enabled, oItem.Text & " is not enabled")
         oItem.PerformClick()

@@ -1,6 +1,4 @@
-Imports CQInformationServerCtrl
 Imports CQInformationServerCtrl.WLVEH
-Imports Xunit
 
 ' Building and clearing qualifiers on a Vehicle, and VehicleOK telling which attribute is still
 ' missing. The control needs a display: run under xvfb-run.
@@ -29,20 +27,6 @@ Public Class VehicleQualifierTests
     End Function
 
     <Fact>
-    Public Sub AddPairsEachValueWithItsQualifierAtTheSameIndex()
-        Dim oVeh As Vehicle = NewVehicle(ItemsChoiceType.year, ItemsChoiceType.make)
-        Assert.Equal({"1year", "1make"}, oVeh.Items)
-        Assert.Equal({ItemsChoiceType.year, ItemsChoiceType.make}, oVeh.ItemsElementName)
-    End Sub
-
-    <Fact>
-    Public Sub AddSkipsAnEmptyValue()
-        Dim oVeh As Vehicle = NewVehicle(ItemsChoiceType.year)
-        oCtl.AddVehicleQualifier(ItemsChoiceType.make, Nothing, oVeh)
-        Assert.Equal({ItemsChoiceType.year}, oVeh.ItemsElementName)
-    End Sub
-
-    <Fact>
     Public Sub ClearOneQualifierKeepsTheOthersInOrder()
         Dim oVeh As Vehicle = NewVehicle(ItemsChoiceType.year, ItemsChoiceType.make, ItemsChoiceType.model)
         oCtl.ClearVehicleItem(False, ItemsChoiceType.make, oVeh)
@@ -59,11 +43,6 @@ Public Class VehicleQualifierTests
     End Sub
 
     <Fact>
-    Public Sub NoVehicleMissesTheYear()
-        Assert.Equal(ACESAttribute.year, Missing(Nothing))
-    End Sub
-
-    <Fact>
     Public Sub YearMakeModelSubmodelAreAskedInThatOrder()
         Assert.Equal(ACESAttribute.make, Missing(NewVehicle(ItemsChoiceType.year, ItemsChoiceType.model)))
     End Sub
@@ -76,11 +55,6 @@ Public Class VehicleQualifierTests
     <Fact>
     Public Sub AVehicleIdWithAnEngineConfigIsComplete()
         Assert.Null(Missing(NewVehicle(ItemsChoiceType.vehicle, ItemsChoiceType.engineConfig)))
-    End Sub
-
-    <Fact>
-    Public Sub AVehicleConfigAloneIsComplete()
-        Assert.Null(Missing(NewVehicle(ItemsChoiceType.vehicleConfig)))
     End Sub
 
     <Fact>

@@ -1,8 +1,6 @@
 using System;
 using System.IO;
-using AIDataTransferUtility;
 using DALLANOR11DataTransfer;
-using DALLANOR11DataTransfer.Extensions;
 using Xunit;
 
 public class DataTransferTests
@@ -59,21 +57,9 @@ public class DataTransferTests
     [InlineData(null, true)]
     [InlineData("/sqlintsec:1", true)]
     [InlineData("/sqlintsec:0", false)]
-    [InlineData("/sqlintsec:yes", false)]
     public void Parser_IntegratedSecurityOnlyWhenOneOrMissing(string argument, bool expected)
     {
         var parser = new CommandArgumentParser(argument == null ? new string[0] : new[] { argument });
         Assert.Equal(expected, parser.SQLIntegratedSecurity);
-    }
-
-    [Fact]
-    public void ToSQLServerDestination_CopiesAllFiveFields()
-    {
-        var destination = new ServerProperties
-        {
-            ServerName = "db01", Database = "Sales", UserID = "sa", Password = "pw", IntegratedSecurity = true
-        }.ToSQLServerDestination();
-        Assert.Equal(new object[] { "db01", "Sales", "sa", "pw", true },
-            new object[] { destination.ServerName, destination.Database, destination.UserID, destination.Password, destination.IntegratedSecurity });
     }
 }

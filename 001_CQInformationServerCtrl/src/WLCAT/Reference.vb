@@ -43,17 +43,6 @@ Namespace WLCAT
         End Function
         
         '''<remarks/>
-        Public Function BegingetCategory(ByVal id As String, ByVal first As String, ByVal last As String, ByVal type() As ItemTypeType, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult
-            Return Me.BeginInvoke("getCategory", New Object() {id, first, last, type}, callback, asyncState)
-        End Function
-        
-        '''<remarks/>
-        Public Function EndgetCategory(ByVal asyncResult As System.IAsyncResult) As Category
-            Dim results() As Object = Me.EndInvoke(asyncResult)
-            Return CType(results(0),Category)
-        End Function
-        
-        '''<remarks/>
         Public Overloads Sub getCategoryAsync(ByVal id As String, ByVal first As String, ByVal last As String, ByVal type() As ItemTypeType)
             Me.getCategoryAsync(id, first, last, type, Nothing)
         End Sub
@@ -84,17 +73,6 @@ Namespace WLCAT
         End Function
         
         '''<remarks/>
-        Public Function BeginsearchItemTypes(ByVal search() As String, ByVal type() As ItemTypeType, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult
-            Return Me.BeginInvoke("searchItemTypes", New Object() {search, type}, callback, asyncState)
-        End Function
-        
-        '''<remarks/>
-        Public Function EndsearchItemTypes(ByVal asyncResult As System.IAsyncResult) As ItemType()
-            Dim results() As Object = Me.EndInvoke(asyncResult)
-            Return CType(results(0),ItemType())
-        End Function
-        
-        '''<remarks/>
         Public Overloads Sub searchItemTypesAsync(ByVal search() As String, ByVal type() As ItemTypeType)
             Me.searchItemTypesAsync(search, type, Nothing)
         End Sub
@@ -112,11 +90,6 @@ Namespace WLCAT
                 Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
                 RaiseEvent searchItemTypesCompleted(Me, New searchItemTypesCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
             End If
-        End Sub
-        
-        '''<remarks/>
-        Public Shadows Sub CancelAsync(ByVal userState As Object)
-            MyBase.CancelAsync(userState)
         End Sub
     End Class
     

@@ -610,29 +610,13 @@ Namespace WLPART
         
         Private listPriceField As CurrencyAmount
         
-        Private buyQuantityField As String
-        
         Private perCarQuantityField As String
         
         Private buyPriceField As CurrencyAmount
         
         Private corePriceField As CurrencyAmount
         
-        Private packageQtyField As String
-        
-        Private caseQtyField As String
-        
-        Private unitSizeField As Measurement
-        
-        Private containerField As Container
-        
-        Private containerFieldSpecified As Boolean
-        
-        Private weightField As Measurement
-        
         Private imageField() As Image
-        
-        Private specificationField() As InfoLink
         
         Private noteField() As Note
         
@@ -645,17 +629,6 @@ Namespace WLPART
             End Get
             Set
                 Me.listPriceField = value
-            End Set
-        End Property
-        
-        '''<remarks/>
-        <System.Xml.Serialization.XmlElementAttribute(DataType:="positiveInteger")>  _
-        Public Property buyQuantity() As String
-            Get
-                Return Me.buyQuantityField
-            End Get
-            Set
-                Me.buyQuantityField = value
             End Set
         End Property
         
@@ -691,69 +664,6 @@ Namespace WLPART
         End Property
         
         '''<remarks/>
-        <System.Xml.Serialization.XmlElementAttribute(DataType:="nonNegativeInteger")>  _
-        Public Property packageQty() As String
-            Get
-                Return Me.packageQtyField
-            End Get
-            Set
-                Me.packageQtyField = value
-            End Set
-        End Property
-        
-        '''<remarks/>
-        <System.Xml.Serialization.XmlElementAttribute(DataType:="nonNegativeInteger")>  _
-        Public Property caseQty() As String
-            Get
-                Return Me.caseQtyField
-            End Get
-            Set
-                Me.caseQtyField = value
-            End Set
-        End Property
-        
-        '''<remarks/>
-        Public Property unitSize() As Measurement
-            Get
-                Return Me.unitSizeField
-            End Get
-            Set
-                Me.unitSizeField = value
-            End Set
-        End Property
-        
-        '''<remarks/>
-        Public Property container() As Container
-            Get
-                Return Me.containerField
-            End Get
-            Set
-                Me.containerField = value
-            End Set
-        End Property
-        
-        '''<remarks/>
-        <System.Xml.Serialization.XmlIgnoreAttribute()>  _
-        Public Property containerSpecified() As Boolean
-            Get
-                Return Me.containerFieldSpecified
-            End Get
-            Set
-                Me.containerFieldSpecified = value
-            End Set
-        End Property
-        
-        '''<remarks/>
-        Public Property weight() As Measurement
-            Get
-                Return Me.weightField
-            End Get
-            Set
-                Me.weightField = value
-            End Set
-        End Property
-        
-        '''<remarks/>
         <System.Xml.Serialization.XmlElementAttribute("image")>  _
         Public Property image() As Image()
             Get
@@ -761,17 +671,6 @@ Namespace WLPART
             End Get
             Set
                 Me.imageField = value
-            End Set
-        End Property
-        
-        '''<remarks/>
-        <System.Xml.Serialization.XmlElementAttribute("specification")>  _
-        Public Property specification() As InfoLink()
-            Get
-                Return Me.specificationField
-            End Get
-            Set
-                Me.specificationField = value
             End Set
         End Property
         
@@ -806,20 +705,7 @@ Namespace WLPART
      System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://ws.lordarel.com/2006/types/common")>  _
     Public Class CurrencyAmount
         
-        Private currencyField As String
-        
         Private amountField As Decimal
-        
-        '''<remarks/>
-        <System.Xml.Serialization.XmlElementAttribute(DataType:="token")>  _
-        Public Property currency() As String
-            Get
-                Return Me.currencyField
-            End Get
-            Set
-                Me.currencyField = value
-            End Set
-        End Property
         
         '''<remarks/>
         Public Property amount() As Decimal
@@ -840,46 +726,7 @@ Namespace WLPART
      System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://ws.lordarel.com/2006/types/common")>  _
     Public Class Image
         
-        Private viewField As String
-        
-        Private widthField As String
-        
-        Private heightField As String
-        
         Private uriField As String
-        
-        '''<remarks/>
-        <System.Xml.Serialization.XmlElementAttribute(DataType:="token")>  _
-        Public Property view() As String
-            Get
-                Return Me.viewField
-            End Get
-            Set
-                Me.viewField = value
-            End Set
-        End Property
-        
-        '''<remarks/>
-        <System.Xml.Serialization.XmlElementAttribute(DataType:="positiveInteger")>  _
-        Public Property width() As String
-            Get
-                Return Me.widthField
-            End Get
-            Set
-                Me.widthField = value
-            End Set
-        End Property
-        
-        '''<remarks/>
-        <System.Xml.Serialization.XmlElementAttribute(DataType:="positiveInteger")>  _
-        Public Property height() As String
-            Get
-                Return Me.heightField
-            End Get
-            Set
-                Me.heightField = value
-            End Set
-        End Property
         
         '''<remarks/>
         <System.Xml.Serialization.XmlElementAttribute(DataType:="anyURI")>  _
