@@ -199,7 +199,7 @@ Public Class JobTests
                 MenuClick(oCtl.grdPV, PartRow("PD1234"), oCtl.MenuItemAddPartsToRO)
                 oCtl.grdPV.Rows(PartRow("PD1234")).Cells(0).Value = True
                 MenuClick(oCtl.grdPV, PartRow("PD1234"), oCtl.MenuItemInsertPartFromInventory)
-                Assert.Equal({"PlacePartsOnRO: BRK PD1234 x1", "InsertItemFromInventory: BRK PD1234"}, HostEvents.Where(Function(s) s.Contains("RO") Or s.Contains("Insert")))
+                Assert.Equal({"PlacePartsOnRO: BRK PD1234 x1", "InsertItemFromInventory: BRK PD1234"}, HostEvents.Where(Function(s) s.StartsWith("PlacePartsOnRO") Or s.StartsWith("InsertItemFromInventory")))
             End Sub)
         RunHosted(Sub()
                 ' Detail mode has no menu: the vehicle from the Catalog tab, the part by keyword.
