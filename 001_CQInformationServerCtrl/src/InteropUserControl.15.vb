@@ -175,7 +175,7 @@ Partial Public Class InteropUserControl
 
     End Sub
     Private Sub tvwMainMenu_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles tvwMainMenu.NodeMouseClick
-        ' Suppresses tabMain_Selecting while SetMainMode switches tabs, so a menu click runs
+        ' Suppresses tabMain_SelectedIndexChanged while SetMainMode switches tabs, so a menu click runs
         ' SetMainMode only once and its clearing is not followed by a second, non-clearing pass.
         DoNotActivateTab = True
         SetMainMode(e.Node.Tag, False, True, True)

@@ -113,8 +113,8 @@ Partial Public Class InteropUserControl
                         oPartS.findItemsByCategoryAsync(WLPART.OrderType.regular, _StoreId, oVehicle, eNode.Tag.id, _ReqItemTypeType, sXMLData)
                         StartProgress("In Progress. Please wait...")
 
-                        ' Only the active display is cleared, and the labour grid is always
-                        ' cleared, so results from the previous node do not mix with the new ones.
+                        ' Only the active display is cleared, and the labour and vehicle information grids are
+                        ' always cleared, so results from the previous node do not mix with the new ones.
                         Select Case _PartsDisplayView
                             Case ePartsDisplayView.ePartsDisplayView_GridView
                                 grdPV.Rows.Clear()
@@ -123,6 +123,7 @@ Partial Public Class InteropUserControl
                             Case Else
                         End Select
                         grdLab.Rows.Clear()
+                        grdVehInfo.Rows.Clear()
 
                         ' A missing response and a response without Items1 both end in the same
                         ' "No Items Found" placeholder.
@@ -735,12 +736,13 @@ Partial Public Class InteropUserControl
     End Sub
 
     ''' <summary>
-    ''' Gives a text-only row a plain text cell in column 0 in place of the column's check box cell.
+    ''' Gives a text-only row a plain, read-only text cell in column 0 in place of the column's check box cell.
     ''' Where the grid inserts the new cell instead of replacing the old one, the old one is taken
     ''' out, so the row keeps one cell per column.
     ''' </summary>
     Private Sub SetTextCell(ByVal oGrid As DataGridView, ByVal iRow As Integer)
         oGrid(0, iRow) = New DataGridViewTextBoxCell
+        oGrid(0, iRow).ReadOnly = True
         If oGrid.Rows(iRow).Cells.Count > oGrid.ColumnCount Then oGrid.Rows(iRow).Cells.RemoveAt(1)
     End Sub
 

@@ -93,6 +93,8 @@ Public MustInherit Class HostTest
 
     Protected Shared Sub ClickNode(ByVal oNode As TreeNode)
         Assert.True(oNode.TreeView.Visible, oNode.TreeView.Name & " is not shown")
+        ' A click selects the node before the tree reports the click.
+        oNode.TreeView.SelectedNode = oNode
         Raise(oNode.TreeView, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(oNode, MouseButtons.Left, 1, 0, 0))
     End Sub
 

@@ -97,6 +97,8 @@ Public Class JobTests
                 Assert.Equal({"PD1234", "PD1234M", "PD2210", "PD2210A"}, PartNumbers(oCtl.grdPV))
                 Assert.Contains("GetInventoryItem: BRK PD1234", HostEvents)
                 Assert.Contains(oCtl.TabVehInfo, oCtl.tabMain.TabPages.Cast(Of TabPage))
+                Dim VehInfoRows As Func(Of Object()) = Function() oCtl.grdVehInfo.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value).ToArray
+                Dim oFirstRows As Object() = VehInfoRows()
                 ' The diagram's link opens in the part-details window (Mono's browser keeps no address).
                 Dim iDiagram As Integer = oCtl.grdVehInfo.Rows.Cast(Of DataGridViewRow).First(Function(r) "42".Equals(r.Cells(0).Value)).Index
                 Assert.Matches("^http://127\.0\.0\.1:\d+/diagrams\?view=system&id=42$", oCtl.grdVehInfo.Rows(iDiagram).Cells(0).Tag.uri)
@@ -107,6 +109,9 @@ Public Class JobTests
                 ClickTab(oCtl.TabLabour)
                 Assert.Same(oCtl.TabLabour, oCtl.tabMain.SelectedTab)
                 Assert.Equal({"Brakes", "Engine Maintenance"}, NodeTexts(oCtl.tvwLab.Nodes))
+                ' Back on the Catalog tab the category is fetched again, and its diagrams are listed once.
+                ClickTab(oCtl.TabCategory)
+                Assert.Equal(oFirstRows, VehInfoRows())
             End Sub)
     End Sub
 
@@ -159,9 +164,11 @@ Public Class JobTests
                 ClickNode(oCtl.tvwLab.Nodes(0))
                 Assert.Equal("Front - R&R", oCtl.grdLab.Rows(1).Cells(2).Value)
                 WaitForROStatus()
+                ' A double-click on the operation's header row does not tick it.
+                DoubleClickRow(oCtl.grdLab, 0)
                 oCtl.grdLab.Rows(1).Cells(0).Value = True
                 MenuClick(oCtl.grdLab, 1, oCtl.MenuItemAddLabourToRO)
-                Assert.Contains("PlaceLabourOnRO: Disc Brake Pads Replace Front - R&R skill B", HostEvents)
+                Assert.Equal({"PlaceLabourOnRO: Disc Brake Pads Replace Front - R&R skill B"}, HostEvents.Where(Function(s) s.StartsWith("PlaceLabourOnRO")))
                 Assert.Empty(Dialogs)
             End Sub)
     End Sub
@@ -196,6 +203,7 @@ Public Class JobTests
                 Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "PD1234")
                 WaitForROStatus()
                 oCtl.grdPV.Rows(PartRow("PD1234")).Cells(0).Value = True
+                DoubleClickRow(oCtl.grdPV, oCtl.grdPV.Rows.Cast(Of DataGridViewRow).First(Function(r) "Alternate  to BRK PD1234".Equals(r.Cells(1).Value)).Index)
                 MenuClick(oCtl.grdPV, PartRow("PD1234"), oCtl.MenuItemAddPartsToRO)
                 oCtl.grdPV.Rows(PartRow("PD1234")).Cells(0).Value = True
                 MenuClick(oCtl.grdPV, PartRow("PD1234"), oCtl.MenuItemInsertPartFromInventory)
@@ -367,6 +375,13 @@ Public MustInherit Class CatalogSteps
         Assert.True(oItem.Enabled, oItem.Text & " is not enabled")
         oItem.PerformClick()
         oCtl.ctnMenu.Close()
+    End Sub
+
+    ''' <summary>Double-clicks a row of a shown grid.</summary>
+    Protected Shared Sub DoubleClickRow(ByVal grd As DataGridView, ByVal iRow As Integer)
+        Assert.True(grd.Visible, grd.Name & " is not shown")
+        Dim oCell As Rectangle = grd.GetCellDisplayRectangle(1, iRow, False)
+        Raise(grd, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, oCell.X + 2, oCell.Y + 2, 0))
     End Sub
 
     ''' <summary>Waits for the control to ask the host whether a repair order is open.</summary>
