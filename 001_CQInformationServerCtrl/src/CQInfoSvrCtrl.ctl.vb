@@ -120,8 +120,7 @@ Partial Public Class InteropUserControl
     'Created On(dd/mm/yyyy)  : 16/04/2007
     '******************************************************************************
     Public Function GetCategorySearchResultsFoundStatus() As Boolean
-        ' True once any result has been stored, even an empty array. A later failed search leaves
-        ' the earlier result in place.
+        ' True once any result has been stored, even an empty array. A failed search clears it.
         Return If(_oCatRes Is Nothing, False, True)
     End Function
     '******************************************************************************
@@ -136,6 +135,7 @@ Partial Public Class InteropUserControl
         ' on success and on failure.
         CloseProgress()
         If e.Error IsNot Nothing Then
+            _oCategory = Nothing
             GetExceptionError(e.Error)
         Else
             _oCategory = e.Result
@@ -151,6 +151,7 @@ Partial Public Class InteropUserControl
     Private Sub oCatS_searchItemTypesCompleted(ByVal sender As Object, ByVal e As CQInformationServerCtrl.WLCAT.searchItemTypesCompletedEventArgs) Handles oCatS.searchItemTypesCompleted
         CloseProgress()
         If e.Error IsNot Nothing Then
+            _oCatRes = Nothing
             GetExceptionError(e.Error)
         Else
             _oCatRes = e.Result
@@ -167,6 +168,7 @@ Partial Public Class InteropUserControl
     Private Sub oPartS_findItemsByCategoryCompleted(ByVal sender As Object, ByVal e As CQInformationServerCtrl.WLPART.findItemsByCategoryCompletedEventArgs) Handles oPartS.findItemsByCategoryCompleted
         CloseProgress()
         If e.Error IsNot Nothing Then
+            _oRespItems = Nothing
             GetExceptionError(e.Error)
         Else
             _oRespItems = e.Result
@@ -182,6 +184,7 @@ Partial Public Class InteropUserControl
     Private Sub oPartS_findItemsByItemTypeCompleted(ByVal sender As Object, ByVal e As CQInformationServerCtrl.WLPART.findItemsByItemTypeCompletedEventArgs) Handles oPartS.findItemsByItemTypeCompleted
         CloseProgress()
         If e.Error IsNot Nothing Then
+            _oRespItems = Nothing
             GetExceptionError(e.Error)
         Else
             _oRespItems = e.Result
@@ -196,8 +199,7 @@ Partial Public Class InteropUserControl
     'Created On(dd/mm/yyyy)  : 16/04/2007
     '******************************************************************************
     Public Function GetPartNumbersSearchResultsFoundStatus() As Boolean
-        ' True once any result has been stored, even an empty array. A later failed search leaves
-        ' the earlier result in place.
+        ' True once any result has been stored, even an empty array. A failed search clears it.
         Return If(_oPart Is Nothing, False, True)
     End Function
     '******************************************************************************
@@ -210,6 +212,7 @@ Partial Public Class InteropUserControl
     Private Sub oPartS_searchPartNumbersCompleted(ByVal sender As Object, ByVal e As CQInformationServerCtrl.WLPART.searchPartNumbersCompletedEventArgs) Handles oPartS.searchPartNumbersCompleted
         CloseProgress()
         If e.Error IsNot Nothing Then
+            _oPart = Nothing
             GetExceptionError(e.Error)
         Else
             _oPart = e.Result
@@ -240,6 +243,7 @@ Partial Public Class InteropUserControl
     '******************************************************************************
     Private Sub oVehS_findVehiclesByVINCompleted(ByVal sender As Object, ByVal e As CQInformationServerCtrl.WLVEH.findVehiclesByVINCompletedEventArgs) Handles oVehS.findVehiclesByVINCompleted
         If e.Error IsNot Nothing Then
+            CloseProgress()
             GetExceptionError(e.Error)
         Else
             CloseProgress()
@@ -467,8 +471,8 @@ Partial Public Class InteropUserControl
             iStartPos = InStr(sACESAttr, "<ns7:acesAttribute>") + 19
             iEndPos = InStr(sACESAttr, "</ns7:acesAttribute>")
             ' Only the first acesAttribute element in the fault detail is read; any later ones are
-            ' ignored.
-            sACESAttr = Mid(sACESAttr, iStartPos, iEndPos - iStartPos)
+            ' ignored. Without the element the length is 0, so no attribute matches.
+            sACESAttr = Mid(sACESAttr, iStartPos, Math.Max(0, iEndPos - iStartPos))
 
             For Each ACESAttr In System.Enum.GetValues(GetType(WLVEH.ACESAttribute))
                 ACESAttrVal = ACESAttr
@@ -582,7 +586,7 @@ Partial Public Class InteropUserControl
                 oCatS.getCategoryAsync(e.Node.Tag.id, 0, 1, _ReqItemTypeType)
                 StartProgress("In Progress. Please wait...")
                 ' _oCategory is assigned only in oCatS_getCategoryCompleted, and a failed call
-                ' leaves the previous value in place.
+                ' clears it.
                 If _oCategory Is Nothing Then Exit Sub
                 ' Child categories are added until the first ItemType is met. Categories listed
                 ' after it are not added, and labour items are then requested for the whole
@@ -599,8 +603,10 @@ Partial Public Class InteropUserControl
                 If bSubCat Then
                     oPartS.SetClientCredential(Of UsernameToken)(UT1)
                     oPartS.SetPolicy(oPolicy)
-                    oVeh.Items = _oVehicle.Items
-                    oVeh.ItemsElementName = _oVehicle.ItemsElementName
+                    If Not _oVehicle Is Nothing Then
+                        oVeh.Items = _oVehicle.Items
+                        oVeh.ItemsElementName = _oVehicle.ItemsElementName
+                    End If
                     oPartS.findItemsByCategoryAsync(WLPART.OrderType.regular, _StoreId, oVeh, e.Node.Tag.id, _ReqItemTypeType, sAlVin)
                     StartProgress("In Progress. Please wait...")
                     grdLab.Rows.Clear()

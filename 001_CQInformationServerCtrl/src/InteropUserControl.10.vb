@@ -146,7 +146,7 @@ Partial Public Class InteropUserControl
                                 POItem.PartDescription = POItem.Manufacturer
                             End If
                             POItem.CustomExportInfo = GetCustomExportInfo(POItem)
-                            oPartItemsSet.AddToSet(POItem)
+                            oPartItemsSet.AddToSet(POItem.Clone)
                             ' Only a newly added part is unchecked; a node whose quantity was
                             ' merged into an existing item stays checked.
                             .Nodes(i).Checked = False
@@ -453,7 +453,8 @@ Partial Public Class InteropUserControl
             End Select
 
         Catch ex As Exception
-            ' Any failure here recalculates the totals instead of showing an error.
+            ' Any failure here is shown, and the totals are recalculated.
+            DisplayErrorMessage(ex.Message.ToString)
             UpdateTotals()
         End Try
     End Sub

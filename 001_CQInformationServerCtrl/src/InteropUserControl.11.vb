@@ -75,6 +75,7 @@ Partial Public Class InteropUserControl
 
             ' The service is called only when at least one row was accepted. With none, no order
             ' request is sent.
+            _OrderConfirmation = Nothing
             If iPartCount > 0 Then
                 ReDim orderedQuantity(iPartCount - 1)
                 oOrderS.orderAsync(SystemID, enOrdertype, _StoreId, txtPurchaseOrder.Text, sOrderMemo, poaOrderedObjects)
@@ -300,7 +301,7 @@ Partial Public Class InteropUserControl
                                         ' With one, the image is kept in the cell's Tag and the
                                         ' cell is drawn blue and underlined.
                                         If P1(i).information.image Is Nothing Then 'No image available therefore disable the part number for the part.
-                                            .Rows(iRow).Cells(5).Style.Font = New System.Drawing.Font("Arial", 9, FontStyle.Regular)
+                                            .Rows(iRow).Cells(4).Style.Font = New System.Drawing.Font("Arial", 9, FontStyle.Regular)
                                             .Rows(iRow).Cells(4).ReadOnly = True
                                         Else
                                             .Rows(iRow).Cells(4).Tag = P1(i).information.image
@@ -351,9 +352,9 @@ Partial Public Class InteropUserControl
                                             If sPartnotes <> String.Empty Then
                                                 .Rows(iRow).Cells(5).Value = TryCast(.Rows(iRow).Tag, PartInvItem).PartDescription & vbCrLf & sPartnotes
                                             End If
-                                            'PerCar QTY
-                                            .Rows(iRow).Cells(16).Value = IIf(P1(i).information.perCarQuantity Is Nothing, 0, P1(i).information.perCarQuantity)
                                         End If
+                                        'PerCar QTY
+                                        .Rows(iRow).Cells(16).Value = IIf(P1(i).information.perCarQuantity Is Nothing, 0, P1(i).information.perCarQuantity)
                                     End If
                                 End If
                             Next

@@ -4,9 +4,9 @@ Partial Public Class InteropUserControl
 #Region " Windows Form Designer generated code "
 
     Private Sub lstVehQualifiers_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstVehQualifiers.MouseUp
-        ' aspiration is used as the "no further qualifier" marker. The submodel, fuel type and
-        ' region branches never change it, so for them the check after the Select treats the
-        ' pick as the last step.
+        ' aspiration is used as the "no further qualifier" marker. The fuel type and region
+        ' branches never change it, and the submodel branch only when it lists the engine bases,
+        ' so otherwise the check after the Select treats the pick as the last step.
         Dim oGetNextItemChoice As WLVEH.ItemsChoiceType = WLVEH.ItemsChoiceType.aspiration
         Dim oSelectedVehicle As WLVEH.Vehicle = Nothing
         Dim sEngineConfig As String
@@ -56,6 +56,7 @@ Partial Public Class InteropUserControl
                         GetVehCredentials(Me._oVehicleDetails, WLVEH.ItemsChoiceType.fuelType)
                     Else
                         UserSelectedQualifier(CQInformationServerCtrl.WLVEH.ItemsChoiceType.engineBase, CQInformationServerCtrl.WLVEH.ACESAttribute.engineBase)
+                        oGetNextItemChoice = CQInformationServerCtrl.WLVEH.ItemsChoiceType.engineBase
                     End If
                 Case CQInformationServerCtrl.WLVEH.ItemsChoiceType.fuelType
                     ClearVehicleItem(False, Me.lblSelectQualifier.Tag, _oVehicle)
@@ -433,6 +434,8 @@ Partial Public Class InteropUserControl
             ' above them. Price and availability stays disabled in both views.
             Case ePartsDisplayView.ePartsDisplayView_TreeView
                 bEnableSpecLinkButtons = CheckedItems(Me.tvwPartsViewDet)
+                MenuItemAddPartsToRO.Enabled = IIf((bEnableSpecLinkButtons = True), bEnableROExport, bEnableSpecLinkButtons)
+                MenuItemAddPartsToOrder.Enabled = bEnableSpecLinkButtons
                 MenuItemPriceAndAvailability.Enabled = False
                 ToolStripViewSeparator.Visible = False
                 MenuShowHideLORDARELPricingToolStripMenuItem.Visible = False

@@ -359,11 +359,12 @@ Partial Public Class InteropUserControl
                     MenuItemInsertPartFromInventory.Enabled = bEnableROExport And Val(oPartItem.MyQOH) > 0
                 End If
 
-                e.Node.ContextMenuStrip.Show(tvwPartsViewDet, ptMouseLoc.X, ptMouseLoc.Y)
+                tvwPartsViewDet.ContextMenuStrip.Show(tvwPartsViewDet, ptMouseLoc.X, ptMouseLoc.Y)
 
             End If
 
         Catch ex As Exception
+            DisplayErrorMessage(ex.Message.ToString)
 
         Finally
             oPartItem = Nothing
@@ -552,7 +553,7 @@ Err_BuildPartsBody:
                         TempAns = TempAns & "%" & Hex(32)
                     End If
                 Case Else
-                    TempAns = TempAns & "%" & Format(Hex(Asc(Mid(StringToEncode, CurChr, 1))), "00")
+                    TempAns = TempAns & "%" & Hex(Asc(Mid(StringToEncode, CurChr, 1))).PadLeft(2, "0"c)
             End Select
             CurChr = CurChr + 1
         Loop
@@ -576,6 +577,7 @@ Err_BuildPartsBody:
         ' so the generated page can reference it as a local file.
         imgLordarel = Image.FromStream(Me.GetType.Assembly.GetManifestResourceStream("CQInformationServerCtrl.LORDAREL_clrSml.jpg"))
         imgLordarel.Save(App_Path() & "LORDAREL_clrSml.jpg")
+        imgLordarel.Dispose()
 
         strimg = "file:///" & Replace(App_Path & "LORDAREL_clrSml.jpg", " ", "%" & Hex(32), 1)
 
@@ -643,7 +645,7 @@ Err_BuildPartDetailHTML:
 
 
     Private Sub InsertPartFromInventory()
-        Dim oPartItem As New PartInvItem
+        Dim oPartItem As PartInvItem = Nothing
 
         Select Case _PartsDisplayView
             Case ePartsDisplayView.ePartsDisplayView_GridView
@@ -747,6 +749,7 @@ Err_BuildPartDetailHTML:
             End If
 
             'get price and available for the parts
+            _oPartOrder = Nothing
             If Index > 0 Then
                 oOrderS.getPriceAvailabilityAsync(type, _StoreId, parts)
                 Me.StartProgress("In Progress. Please wait...")

@@ -392,13 +392,16 @@ Partial Public Class InteropUserControl
             ' Get vehicle Qualifiers Overview for the Given Qualifier Attribute
             oVehS.SetClientCredential(Of UsernameToken)(UT1)
             oVehS.SetPolicy(oPolicy)
+            _oVehicleACESOptions = Nothing
             oVehS.findVehicleAsync(_oVehicle, oVehQualAttr)
 
             StartProgress("In Progress. Please wait...")
 
             ' Clears the given level and every level after it in year, make, model, submodel
-            ' order. For example, a new year empties make, model and submodel.
+            ' order. For example, a new year empties make, model and submodel. A failed call
+            ' leaves no options to list.
             ResetControls(oVehQualAttr)
+            If _oVehicleACESOptions Is Nothing OrElse _oVehicleACESOptions.Items Is Nothing Then Exit Function
             If oVehQualAttr = WLVEH.ACESAttribute.year Then
                 oCb = cmbvY
             ElseIf oVehQualAttr = WLVEH.ACESAttribute.make Then

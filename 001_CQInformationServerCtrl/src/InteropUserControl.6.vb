@@ -522,7 +522,9 @@ Partial Public Class InteropUserControl
             For i = 0 To oParts.Length - 1
                 If _PartsDisplayView = ePartsDisplayView.ePartsDisplayView_TreeView Then
 
-                    ' A part without an id, or with an empty part number, gets no tree node.
+                    ' A part without an id, or with an empty part number, gets no tree node, and
+                    ' its alternates and supersessions are not shown.
+                    oParent = Nothing
                     If Not oParts(i).id Is Nothing Then
                         If Not oParts(i).id.number = String.Empty Then
                             ' The node key is the part's index as text, for example "2".

@@ -22,7 +22,8 @@ Partial Public Class InteropUserControl
             If LabOp Is Nothing Then
                 GrdRow = grdLab.Rows.Add
                 grdLab.Rows(GrdRow).Cells(2).Value = "No Labour Found"
-                grdPV.Rows(GrdRow).Cells(0).ReadOnly = True
+                grdLab.Rows(GrdRow).Cells(0).ReadOnly = True
+                Exit Sub
             Else
                 GrdRow = grdLab.Rows.Add
             End If
@@ -132,14 +133,14 @@ Partial Public Class InteropUserControl
             'Check for blank information
             If PassDesc Is Nothing Or PassDesc = String.Empty Then PassDesc = ItemDescription & " " & ItemPosition
             ' A part without a number adds no rows and leaves the node's Tag unchanged.
-            If PassId.number = String.Empty Or PassDesc = String.Empty Then Exit Sub
+            If PassId IsNot Nothing AndAlso PassId.number = String.Empty Or PassDesc = String.Empty Then Exit Sub
 
             'Retrieve back the original object
-            If Not PassNode.Tag Is Nothing Then oPartInvItem = CType(PassNode.Tag, PartInvItem)
+            If Not PassNode.Tag Is Nothing Then oPartInvItem = CType(PassNode.Tag, PartInvItem) Else oPartInvItem = New PartInvItem
             ' Quantity is reset to 1 each time a part is added.
             oPartInvItem.QTY = 1
             ''Adds Only Dealer Quantity Available
-            If PassInfo.location Is Nothing Then
+            If PassInfo Is Nothing OrElse PassInfo.location Is Nothing Then
                 RemoveNodeCheckbox(PassNode.Nodes.Add(sNoQty))
             Else
                 DCqty = 0
@@ -216,7 +217,7 @@ Partial Public Class InteropUserControl
                 ' and QOH rows below are built after it so they show whatever the handlers set;
                 ' moving those rows above this line would show the values from before the event.
                 RaiseEvent GetInventoryItem(oPartInvItem)
-                oNodeText = "Cost: " & PassInfo.buyPrice.amount.ToString & " Price: " & oPartInvItem.CustPrice & " MRG: " & oPartInvItem.Margins & "% Core: " & oPartInvItem.Core
+                oNodeText = "Cost: " & If(PassInfo.buyPrice Is Nothing, "0.00", PassInfo.buyPrice.amount.ToString) & " Price: " & oPartInvItem.CustPrice & " MRG: " & oPartInvItem.Margins & "% Core: " & oPartInvItem.Core
                 RemoveNodeCheckbox(PassNode.Nodes.Add(oNodeText))
                 RemoveNodeCheckbox(PassNode.Nodes.Add("Your QOH: " & oPartInvItem.MyQOH & " Last Cost: " & oPartInvItem.Cost))
                 If Val(oPartInvItem.MyQOH) > 0 Then
@@ -340,8 +341,8 @@ Partial Public Class InteropUserControl
     End Sub
 
     ''' <summary>
-    ''' Each linked diagram adds a grdVehInfo row. The first cell shows the id from the link and
-    ''' keeps the link in its Tag, and the row Tag keeps the diagram item.
+    ''' Each diagram adds a grdVehInfo row. For a linked one the first cell shows the id from the link
+    ''' and keeps the link in its Tag, and the row Tag keeps the diagram item.
     ''' </summary>
     Private Sub AddDiagramToGrid(ByVal oDiagramItem As WLPART.SystemDiagramItem, ByVal oDItem As WLPART.SystemDiagram)
         Dim GrdColumn As String
@@ -356,6 +357,7 @@ Partial Public Class InteropUserControl
 
         Try
             If oDItem.link Is Nothing Then
+                GrdRow = grdVehInfo.Rows.Add
                 grdVehInfo.Rows(GrdRow).Cells(0).Style.Font = New System.Drawing.Font("Arial", 9, FontStyle.Regular)
                 grdVehInfo.Rows(GrdRow).Cells(0).ReadOnly = True
             Else

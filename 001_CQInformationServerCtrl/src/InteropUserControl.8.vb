@@ -42,9 +42,10 @@ Partial Public Class InteropUserControl
         PassDesc = ItemDescription & " " & ItemPosition
       End If
 
-      ' No row is added unless the part has a number. Rows are built in order: an optional banner
-      ' row, the part row, an optional description row, then an optional note row.
-      If PassId.number = String.Empty Or PassDesc = String.Empty Then Exit Sub
+      ' A part with an empty number adds no row, and one without an id only a "No Part Found" row.
+      ' Rows are built in order: an optional banner row, the part row, an optional description row,
+      ' then an optional note row.
+      If PassId IsNot Nothing AndAlso PassId.number = String.Empty Or PassDesc = String.Empty Then Exit Sub
 
       oPartInvItem = New PartInvItem
 
@@ -59,6 +60,7 @@ Partial Public Class InteropUserControl
         ' of its own.
         SetTextCell(grdPV, lRowId)
         grdPV.Rows(lRowId).Tag = "HMrg"
+        Exit Sub
       Else
         ' A regular item gets no banner row. The other two types first add a tinted row naming
         ' MainPart, so MainPart must be set for them.
@@ -302,57 +304,57 @@ Partial Public Class InteropUserControl
       ' given. The engine and bed headers use Pref_HDRAttr; the other headers use Pref_Attr.
       AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.engineBase).ToString, ACESAttribute.engineBase.ToString, ACESAttribute.engineBase, Nothing)
       AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.aspiration).ToString, ACESAttribute.aspiration.ToString, ACESAttribute.aspiration, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.cylinderHeadType).ToString, ACESAttribute.cylinderHeadType.ToString, ACESAttributeParent = ACESAttribute.cylinderHeadType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.cylinderHeadType).ToString, ACESAttribute.cylinderHeadType.ToString, ACESAttribute.cylinderHeadType, Nothing)
       ' The driveType key is added twice, here and again at root level, so a key search returns
       ' only one of the two nodes.
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.driveType).ToString, ACESAttribute.driveType.ToString, ACESAttributeParent = ACESAttribute.driveType, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.engineDesignation).ToString, ACESAttribute.engineDesignation.ToString, ACESAttributeParent = ACESAttribute.engineDesignation, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.engineMfr).ToString, ACESAttribute.engineMfr.ToString, ACESAttributeParent = ACESAttribute.engineMfr, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.engineVIN).ToString, ACESAttribute.engineVIN.ToString, ACESAttributeParent = ACESAttribute.engineVIN, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.engineVersion).ToString, ACESAttribute.engineVersion.ToString, ACESAttributeParent = ACESAttribute.engineVersion, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.fuelDeliverySubType).ToString, ACESAttribute.fuelDeliverySubType.ToString, ACESAttributeParent = ACESAttribute.fuelDeliverySubType, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.fuelDeliveryType).ToString, ACESAttribute.fuelDeliveryType.ToString, ACESAttributeParent = ACESAttribute.fuelDeliveryType, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.fuelSystemControlType).ToString, ACESAttribute.fuelSystemControlType.ToString, ACESAttributeParent = ACESAttribute.fuelSystemControlType, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.fuelSystemDesign).ToString, ACESAttribute.fuelSystemDesign.ToString, ACESAttributeParent = ACESAttribute.fuelSystemDesign, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.driveType).ToString, ACESAttribute.driveType.ToString, ACESAttribute.driveType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.engineDesignation).ToString, ACESAttribute.engineDesignation.ToString, ACESAttribute.engineDesignation, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.engineMfr).ToString, ACESAttribute.engineMfr.ToString, ACESAttribute.engineMfr, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.engineVIN).ToString, ACESAttribute.engineVIN.ToString, ACESAttribute.engineVIN, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.engineVersion).ToString, ACESAttribute.engineVersion.ToString, ACESAttribute.engineVersion, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.fuelDeliverySubType).ToString, ACESAttribute.fuelDeliverySubType.ToString, ACESAttribute.fuelDeliverySubType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.fuelDeliveryType).ToString, ACESAttribute.fuelDeliveryType.ToString, ACESAttribute.fuelDeliveryType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.fuelSystemControlType).ToString, ACESAttribute.fuelSystemControlType.ToString, ACESAttribute.fuelSystemControlType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.fuelSystemDesign).ToString, ACESAttribute.fuelSystemDesign.ToString, ACESAttribute.fuelSystemDesign, Nothing)
 
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.fuelType).ToString, ACESAttribute.fuelType.ToString, ACESAttributeParent = ACESAttribute.fuelType, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.ignitionSystemType).ToString, ACESAttribute.ignitionSystemType.ToString, ACESAttributeParent = ACESAttribute.ignitionSystemType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.fuelType).ToString, ACESAttribute.fuelType.ToString, ACESAttribute.fuelType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.ignitionSystemType).ToString, ACESAttribute.ignitionSystemType.ToString, ACESAttribute.ignitionSystemType, Nothing)
 
       i = AddNode(tvwVehQual, Nothing, Pref_HDRAttr & "bedConfig", "Bed Configuration", Pref_HDRAttr & "bedConfig", Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.bedLength).ToString, ACESAttribute.bedLength.ToString, ACESAttributeParent = ACESAttribute.bedLength, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.bedType).ToString, ACESAttribute.bedType.ToString, ACESAttributeParent = ACESAttribute.bedType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.bedLength).ToString, ACESAttribute.bedLength.ToString, ACESAttribute.bedLength, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.bedType).ToString, ACESAttribute.bedType.ToString, ACESAttribute.bedType, Nothing)
 
       i = AddNode(tvwVehQual, Nothing, Pref_Attr & "bodyStyleConfig", "Body Style Configuration", Pref_Attr & "bodyStyleConfig", Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.bodyType).ToString, ACESAttribute.bodyType.ToString, ACESAttributeParent = ACESAttribute.bodyType, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.bodyNumDoors).ToString, ACESAttribute.bodyNumDoors.ToString, ACESAttributeParent = ACESAttribute.bodyNumDoors, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.bodyType).ToString, ACESAttribute.bodyType.ToString, ACESAttribute.bodyType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.bodyNumDoors).ToString, ACESAttribute.bodyNumDoors.ToString, ACESAttribute.bodyNumDoors, Nothing)
 
-      AddNode(tvwVehQual, Nothing, Pref_Attr & (ACESAttribute.driveType).ToString, ACESAttribute.driveType.ToString, ACESAttributeParent = ACESAttribute.driveType, Nothing)
+      AddNode(tvwVehQual, Nothing, Pref_Attr & (ACESAttribute.driveType).ToString, ACESAttribute.driveType.ToString, ACESAttribute.driveType, Nothing)
 
-      AddNode(tvwVehQual, Nothing, Pref_Attr & (ACESAttribute.mfrBodyCode).ToString, ACESAttribute.mfrBodyCode.ToString, ACESAttributeParent = ACESAttribute.mfrBodyCode, Nothing)
-      AddNode(tvwVehQual, Nothing, Pref_Attr & (ACESAttribute.wheelBase).ToString, ACESAttribute.wheelBase.ToString, ACESAttributeParent = ACESAttribute.wheelBase, Nothing)
+      AddNode(tvwVehQual, Nothing, Pref_Attr & (ACESAttribute.mfrBodyCode).ToString, ACESAttribute.mfrBodyCode.ToString, ACESAttribute.mfrBodyCode, Nothing)
+      AddNode(tvwVehQual, Nothing, Pref_Attr & (ACESAttribute.wheelBase).ToString, ACESAttribute.wheelBase.ToString, ACESAttribute.wheelBase, Nothing)
       i = AddNode(tvwVehQual, Nothing, Pref_Attr & "brakeConfig", "Brake Configuration", Pref_Attr & "brakeConfig", Nothing)
 
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.frontBrakeType).ToString, ACESAttribute.frontBrakeType.ToString, ACESAttributeParent = ACESAttribute.frontBrakeType, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.rearBrakeType).ToString, ACESAttribute.rearBrakeType.ToString, ACESAttributeParent = ACESAttribute.rearBrakeType, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.brakeABS).ToString, ACESAttribute.brakeABS.ToString, ACESAttributeParent = ACESAttribute.brakeABS, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.brakeSystem).ToString, ACESAttribute.brakeSystem.ToString, ACESAttributeParent = ACESAttribute.brakeSystem, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.frontBrakeType).ToString, ACESAttribute.frontBrakeType.ToString, ACESAttribute.frontBrakeType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.rearBrakeType).ToString, ACESAttribute.rearBrakeType.ToString, ACESAttribute.rearBrakeType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.brakeABS).ToString, ACESAttribute.brakeABS.ToString, ACESAttribute.brakeABS, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.brakeSystem).ToString, ACESAttribute.brakeSystem.ToString, ACESAttribute.brakeSystem, Nothing)
 
       i = AddNode(tvwVehQual, Nothing, Pref_Attr & "springTypeConfig", "Spring Type Configuration", Pref_Attr & "springTypeConfig", Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.frontSpringType).ToString, ACESAttribute.frontSpringType.ToString, ACESAttributeParent = ACESAttribute.frontSpringType, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.rearSpringType).ToString, ACESAttribute.rearSpringType.ToString, ACESAttributeParent = ACESAttribute.rearSpringType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.frontSpringType).ToString, ACESAttribute.frontSpringType.ToString, ACESAttribute.frontSpringType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.rearSpringType).ToString, ACESAttribute.rearSpringType.ToString, ACESAttribute.rearSpringType, Nothing)
 
 
       i = AddNode(tvwVehQual, Nothing, Pref_Attr & "steeringConfig", "Steering Configuration", Pref_Attr & "steeringConfig", Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.steeringSystem).ToString, ACESAttribute.steeringSystem.ToString, ACESAttributeParent = ACESAttribute.steeringSystem, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.steeringType).ToString, ACESAttribute.steeringType.ToString, ACESAttributeParent = ACESAttribute.steeringType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.steeringSystem).ToString, ACESAttribute.steeringSystem.ToString, ACESAttribute.steeringSystem, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.steeringType).ToString, ACESAttribute.steeringType.ToString, ACESAttribute.steeringType, Nothing)
 
       i = AddNode(tvwVehQual, Nothing, Pref_Attr & "transmission", "Transmission Configuration", Pref_Attr & "transmission", oFontBold)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.transmissionControlType).ToString, ACESAttribute.transmissionControlType.ToString, ACESAttributeParent = ACESAttribute.transmissionControlType, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.transmissionElecControlled).ToString, ACESAttribute.transmissionElecControlled.ToString, ACESAttributeParent = ACESAttribute.transmissionElecControlled, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.transmissionMfr).ToString, ACESAttribute.transmissionMfr.ToString, ACESAttributeParent = ACESAttribute.transmissionMfr, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.transmissionMfrCode).ToString, ACESAttribute.transmissionMfrCode.ToString, ACESAttributeParent = ACESAttribute.transmissionMfrCode, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.transmissionNumSpeeds).ToString, ACESAttribute.transmissionNumSpeeds.ToString, ACESAttributeParent = ACESAttribute.transmissionNumSpeeds, Nothing)
-      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.transmissionType).ToString, ACESAttribute.transmissionType.ToString, ACESAttributeParent = ACESAttribute.transmissionType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.transmissionControlType).ToString, ACESAttribute.transmissionControlType.ToString, ACESAttribute.transmissionControlType, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.transmissionElecControlled).ToString, ACESAttribute.transmissionElecControlled.ToString, ACESAttribute.transmissionElecControlled, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.transmissionMfr).ToString, ACESAttribute.transmissionMfr.ToString, ACESAttribute.transmissionMfr, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.transmissionMfrCode).ToString, ACESAttribute.transmissionMfrCode.ToString, ACESAttribute.transmissionMfrCode, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.transmissionNumSpeeds).ToString, ACESAttribute.transmissionNumSpeeds.ToString, ACESAttribute.transmissionNumSpeeds, Nothing)
+      AddNode(tvwVehQual, tvwVehQual.Nodes(i), Pref_Attr & (ACESAttribute.transmissionType).ToString, ACESAttribute.transmissionType.ToString, ACESAttribute.transmissionType, Nothing)
 
     Catch ex As Exception
       DisplayErrorMessage(ex.Message.ToString)

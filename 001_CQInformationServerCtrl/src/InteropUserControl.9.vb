@@ -403,7 +403,7 @@ Partial Public Class InteropUserControl
                     myDataReader.Read()
                     nInv_Qoh = myDataReader("qoh").ToString
                     sInv_SC = myDataReader("salesclass").ToString
-                    oSupId = myDataReader("supid").ToString
+                    oSupId = Val(myDataReader("supid").ToString)
                 End If
                 oConnection.Close()
             End Using
@@ -722,6 +722,8 @@ Partial Public Class InteropUserControl
             End With
 
             oFrm.ShowDialog()
+            ' A closed modal window is only hidden, so the one shown here is released.
+            lbl.FindForm.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
         End Try

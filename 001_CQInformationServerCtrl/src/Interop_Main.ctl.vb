@@ -437,8 +437,8 @@ Partial Public Class InteropUserControl
                     _ReqItemTypeType(7) = WLCAT.ItemTypeType.VSD
                     _ReqItemTypeType(8) = WLCAT.ItemTypeType.NA
                 Case eCatAction.eCatAction_Search_Lab
-                    ReDim _ReqItemTypeType(1)
-                    _ReqItemTypeType(1) = WLCAT.ItemTypeType.L
+                    ReDim _ReqItemTypeType(0)
+                    _ReqItemTypeType(0) = WLCAT.ItemTypeType.L
             End Select
         Catch Ex As Exception
             DisplayErrorMessage(Ex.Message.ToString)

@@ -58,6 +58,13 @@ Public Class PartInvItem
         MyBase.New()
     End Sub
 
+    ''' <summary>
+    ''' A copy of this item, so an order line keeps its own quantity apart from the node it came from.
+    ''' </summary>
+    Friend Function Clone() As PartInvItem
+        Return CType(MemberwiseClone(), PartInvItem)
+    End Function
+
     Public Property Status() As ePartStatus
         Get
             Return _Status

@@ -211,12 +211,24 @@ Public Class JobTests
             End Sub)
         RunHosted(Sub()
                 ' Detail mode has no menu: the vehicle from the Catalog tab, the part by keyword.
+                AddHandler oCtl.GetInventoryItem, Sub(o) o.MyQOH = "3"
                 ChooseVehicle("2005", "Ford", "Focus", "SE")
                 oCtl.txtSearch.Text = "Oil"
                 oCtl.cmdSearch.PerformClick()
                 ClickNode(oCtl.tvwCat.Nodes(0))
                 oCtl.tvwPartsViewDet.Nodes(0).Checked = True
                 Assert.Contains("DetailViewItemChecked: FIL OF100 x1", HostEvents)
+                ' A detail row two levels under the part inserts nothing from inventory.
+                WaitForROStatus()
+                Dim iEvents As Integer = HostEvents.Count
+                Dim oDetails As TreeNode = oCtl.tvwPartsViewDet.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Details")
+                oDetails.Expand()
+                Raise(oCtl.tvwPartsViewDet, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(oDetails.Nodes(0), MouseButtons.Right, 1, 0, 0))
+                Assert.True(oCtl.MenuItemInsertPartFromInventory.Enabled)
+                oCtl.MenuItemInsertPartFromInventory.PerformClick()
+                oCtl.ctnMenu.Close()
+                Assert.DoesNotContain(HostEvents.Skip(iEvents), Function(s) s.StartsWith("InsertItemFromInventory"))
+                Assert.Empty(Dialogs)
             End Sub, InteropUserControl.eOperationMode.opMod_Detail)
     End Sub
 
@@ -240,7 +252,28 @@ Public Class JobTests
                 Assert.Matches("^OrderConfirmation: \d{6}-\d{4} FIL OF100 x2(\.00)?$", HostEvents.Last)
                 Assert.StartsWith("Purchase Order: Confirm Purchase Order To Store: 101", Dialogs(0))
                 Assert.StartsWith("Order: Confirmation #:", Dialogs(1))
+                ' With the line unticked nothing is priced, and the last prices are not taken again.
+                Search(InteropUserControl.eMainMenuMode.eMainMenuMode_SRCH_PART, "OF100")
+                oCtl.grdPV.Rows(PartRow("OF100")).Cells(0).Value = True
+                MenuClick(oCtl.grdPV, PartRow("OF100"), oCtl.MenuItemAddPartsToOrder)
+                DoubleClickRow(oCtl.grdOrder, 0)
+                MenuClick(oCtl.grdOrder, 0, oCtl.MenuItemPriceAndAvailability)
+                Assert.Equal("Order: Unable submit an Price and Availability request.", Dialogs.Last)
             End Sub)
+        RunHosted(Sub()
+                ' A host that marks its parts for the order adds a checked tree node three times: one line of quantity 3.
+                AddHandler oCtl.GetInventoryItem, Sub(o) o.TAG2 = "ORDER"
+                ChooseVehicle("2005", "Ford", "Focus", "SE")
+                oCtl.txtSearch.Text = "Oil"
+                oCtl.cmdSearch.PerformClick()
+                ClickNode(oCtl.tvwCat.Nodes(0))
+                oCtl.tvwPartsViewDet.Nodes(0).Checked = True
+                oCtl.AddPartsFromTreeViewToOrder()
+                oCtl.tvwPartsViewDet.Nodes(0).Checked = True
+                oCtl.AddPartsFromTreeViewToOrder()
+                oCtl.AddPartsFromTreeViewToOrder()
+                Assert.Equal(3D, CDec(oCtl.grdOrder.Rows(0).Cells(2).Value))
+            End Sub, InteropUserControl.eOperationMode.opMod_Detail)
     End Sub
 
     <Fact>
@@ -281,8 +314,13 @@ Public Class ErrorPathTests
     Public Sub AnAmbiguousVehicleIsAskedForTheAttributeTheServiceNames()
         RunHosted(Sub()
                 ChooseVehicle("2005", "Ford", "F-150", "XL")
+                ClickNode(oCtl.tvwCat.Nodes(0))
+                ClickNode(oCtl.tvwCat.Nodes(0).Nodes(0))
+                Assert.Equal({"PD3300"}, PartNumbers(oCtl.grdPV))
                 ClickNode(oCtl.tvwCat.Nodes(2))
                 ClickNode(oCtl.tvwCat.Nodes(2).Nodes(0))
+                ' The failed request shows none of the earlier category's parts.
+                Assert.Empty(PartNumbers(oCtl.grdPV))
                 Assert.Equal(WLVEH.ItemsChoiceType.driveType, oCtl.lblSelectQualifier.Tag)
                 Assert.Equal({"4WD", "RWD"}, Choices())
                 Assert.Same(oCtl.TabVehicle, oCtl.tabMain.SelectedTab)
