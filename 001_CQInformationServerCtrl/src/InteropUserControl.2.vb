@@ -1,4 +1,0 @@
-Partial Public Class InteropUserControl
-    Inherits System.Windows.Forms.UserControl
-
-End Class
