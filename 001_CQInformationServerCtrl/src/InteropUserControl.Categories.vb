@@ -397,14 +397,14 @@ Partial Public Class InteropUserControl
                 Select Case sGridName
 
                     Case "grdPV"
-                        oGrid.Rows(len).Cells(1).Value = "No Items Found"
-                        oGrid.Rows(len).Cells(0).ReadOnly = True
+                        oGrid.Rows(len).Cells(eGrdPartViewColumns.GrdPartViewColumns_Info).Value = "No Items Found"
+                        oGrid.Rows(len).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).ReadOnly = True
                         ' The first cell of the placeholder row is replaced with a plain text cell
                         ' instead of the column's own cell type.
                         SetTextCell(oGrid, len)
                     Case "grdLab"
-                        oGrid.Rows(len).Cells(2).Value = "No Items Found"
-                        oGrid.Rows(len).Cells(0).ReadOnly = True
+                        oGrid.Rows(len).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).Value = "No Items Found"
+                        oGrid.Rows(len).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Select).ReadOnly = True
                         SetTextCell(oGrid, len)
                     Case Else
                 End Select
@@ -491,9 +491,9 @@ Partial Public Class InteropUserControl
 
                         nNewRow = grdPV.Rows.Add()
                         grdPV.Rows(nNewRow).DefaultCellStyle.BackColor = Color.Beige
-                        grdPV.Rows(nNewRow).Cells(1).Value = Trim(sCatDesc & " " & sPosn)
-                        grdPV.Rows(nNewRow).Cells(6).Value = Trim(sCatDesc & " " & sPosn)
-                        grdPV.Rows(nNewRow).Cells(0).ReadOnly = True
+                        grdPV.Rows(nNewRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_Info).Value = Trim(sCatDesc & " " & sPosn)
+                        grdPV.Rows(nNewRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_Manufacturer).Value = Trim(sCatDesc & " " & sPosn)
+                        grdPV.Rows(nNewRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).ReadOnly = True
                         SetTextCell(grdPV, nNewRow)
                         ' The "HMrg" tag marks this row as a category header, as opposed to the
                         ' part rows added by AddPartToGrid.
@@ -645,8 +645,8 @@ Partial Public Class InteropUserControl
                 ' grid, and its diagrams follow below it.
                 nNewRow = grdVehInfo.Rows.Add()
                 grdVehInfo.Rows(nNewRow).DefaultCellStyle.BackColor = Color.Beige
-                grdVehInfo.Rows(nNewRow).Cells(0).Value = sCatDesc
-                grdVehInfo.Rows(nNewRow).Cells(0).Value = sCatDesc
+                grdVehInfo.Rows(nNewRow).Cells(eGrdVehInfo.eGrdVehInfo_Desc).Value = sCatDesc
+                grdVehInfo.Rows(nNewRow).Cells(eGrdVehInfo.eGrdVehInfo_Desc).Value = sCatDesc
                 grdVehInfo.Rows(nNewRow).Tag = "HMrg"
             End If
 
@@ -689,9 +689,9 @@ Partial Public Class InteropUserControl
 
             nNewRow = grdLab.Rows.Add()
             grdLab.Rows(nNewRow).DefaultCellStyle.BackColor = Color.FromArgb(236, 233, 243)
-            grdLab.Rows(nNewRow).Cells(2).Style.Font = oFontBold
-            grdLab.Rows(nNewRow).Cells(2).Value = oLaborItem.itemType.description
-            grdLab.Rows(nNewRow).Cells(0).ReadOnly = True
+            grdLab.Rows(nNewRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).Style.Font = oFontBold
+            grdLab.Rows(nNewRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).Value = oLaborItem.itemType.description
+            grdLab.Rows(nNewRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Select).ReadOnly = True
             SetTextCell(grdLab, nNewRow)
 
             'Add the Oper Items
@@ -700,34 +700,34 @@ Partial Public Class InteropUserControl
                 For j = 0 To oLaborItem.operation.Length - 1
                     ' The text of the current header cell is passed along, so each labour row is
                     ' tied to the block it belongs to.
-                    AddLaborToGrid(grdLab.Rows(nNewRow).Cells(2).Value, Nothing, oLaborItem.operation(j), eItemType.eItemType_REGULAR)
+                    AddLaborToGrid(grdLab.Rows(nNewRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).Value, Nothing, oLaborItem.operation(j), eItemType.eItemType_REGULAR)
                 Next
             End If
             'Add the Additional Items
             If Not oLaborItem.additional Is Nothing Then
                 nNewRow = grdLab.Rows.Add()
                 grdLab.Rows(nNewRow).DefaultCellStyle.BackColor = Color.FromArgb(225, 238, 228)
-                grdLab.Rows(nNewRow).Cells(2).Style.Font = oFontBold
-                grdLab.Rows(nNewRow).Cells(2).Value = "Additional Time"
-                grdLab.Rows(nNewRow).Cells(0).ReadOnly = True
+                grdLab.Rows(nNewRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).Style.Font = oFontBold
+                grdLab.Rows(nNewRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).Value = "Additional Time"
+                grdLab.Rows(nNewRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Select).ReadOnly = True
                 SetTextCell(grdLab, nNewRow)
                 For i = 0 To oLaborItem.additional.Length - 1
                     ' From here on, nNewRow points at the "Additional Time" header, so its rows
                     ' are tied to that header and not to the item-type header.
-                    AddLaborToGrid(grdLab.Rows(nNewRow).Cells(2).Value, Nothing, oLaborItem.additional(i), eItemType.eItemType_ADDITIONAL)
+                    AddLaborToGrid(grdLab.Rows(nNewRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).Value, Nothing, oLaborItem.additional(i), eItemType.eItemType_ADDITIONAL)
                 Next
             End If
             'Add the Combination Items
             If Not oLaborItem.combination Is Nothing Then
                 nNewRow = grdLab.Rows.Add()
                 grdLab.Rows(nNewRow).DefaultCellStyle.BackColor = Color.FromArgb(240, 219, 210)
-                grdLab.Rows(nNewRow).Cells(2).Style.Font = oFontBold
-                grdLab.Rows(nNewRow).Cells(2).Value = "Combinations"
+                grdLab.Rows(nNewRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).Style.Font = oFontBold
+                grdLab.Rows(nNewRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).Value = "Combinations"
                 grdLab.Rows(nNewRow).DefaultCellStyle.BackColor = Color.FromArgb(250, 247, 182)
-                grdLab.Rows(nNewRow).Cells(0).ReadOnly = True
+                grdLab.Rows(nNewRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Select).ReadOnly = True
                 SetTextCell(grdLab, nNewRow)
                 For i = 0 To oLaborItem.combination.Length - 1
-                    AddLaborToGrid(grdLab.Rows(nNewRow).Cells(2).Value, Nothing, oLaborItem.combination(i), eItemType.eItemType_COMBINATION)
+                    AddLaborToGrid(grdLab.Rows(nNewRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).Value, Nothing, oLaborItem.combination(i), eItemType.eItemType_COMBINATION)
                 Next
             End If
 

@@ -94,8 +94,8 @@ Partial Public Class InteropUserControl
         End If
 
         Select Case e.ColumnIndex
-            Case 0
-                grdLab.Rows(e.RowIndex).Cells(3).Selected = True
+            Case eGrdLaborViewColumns.eGrdLaborViewColumns_Select
+                grdLab.Rows(e.RowIndex).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Skill).Selected = True
                 grdLab.Rows(e.RowIndex).Cells(e.ColumnIndex).Selected = True
 
         End Select
@@ -120,7 +120,7 @@ Partial Public Class InteropUserControl
 
             ' Column 3 is selected before the clicked cell, so both are selected when the menu
             ' opens.
-            grdLab.Rows(e.RowIndex).Cells(3).Selected = True
+            grdLab.Rows(e.RowIndex).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Skill).Selected = True
             grdLab.Rows(e.RowIndex).Cells(e.ColumnIndex).Selected = True
 
             MenuItemAddLabourToRO.Text = "Place Selected " & _LaborString_US_CAN & " On RO"
@@ -283,12 +283,12 @@ Partial Public Class InteropUserControl
             Exit Sub
         End If
 
-        If grdLab.Rows(grdLab.HitTest(e.X, e.Y).RowIndex).Cells(0).ReadOnly Then
+        If grdLab.Rows(grdLab.HitTest(e.X, e.Y).RowIndex).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Select).ReadOnly Then
             Exit Sub
         End If
 
         ' Toggles the checkbox in column 0. Read-only rows were excluded above.
-        grdLab.Rows(grdLab.HitTest(e.X, e.Y).RowIndex).Cells(0).Value = Not grdLab.Rows(grdLab.HitTest(e.X, e.Y).RowIndex).Cells(0).Value
+        grdLab.Rows(grdLab.HitTest(e.X, e.Y).RowIndex).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Select).Value = Not grdLab.Rows(grdLab.HitTest(e.X, e.Y).RowIndex).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Select).Value
 
     End Sub
 
@@ -297,13 +297,13 @@ Partial Public Class InteropUserControl
             Exit Sub
         End If
 
-        If grdOrder.Rows(grdOrder.HitTest(e.X, e.Y).RowIndex).Cells(0).ReadOnly Then
+        If grdOrder.Rows(grdOrder.HitTest(e.X, e.Y).RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).ReadOnly Then
             Exit Sub
         End If
 
         ' Column 0 is the include flag for an order line: GetPriceAndAvailability sends only lines
         ' with it checked. Totals are recalculated after each toggle.
-        grdOrder.Rows(grdOrder.HitTest(e.X, e.Y).RowIndex).Cells(0).Value = Not grdOrder.Rows(grdOrder.HitTest(e.X, e.Y).RowIndex).Cells(0).Value
+        grdOrder.Rows(grdOrder.HitTest(e.X, e.Y).RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).Value = Not grdOrder.Rows(grdOrder.HitTest(e.X, e.Y).RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).Value
 
         UpdateTotals()
 
@@ -718,13 +718,13 @@ Err_BuildPartDetailHTML:
                 For lineItem = 0 To (.Rows.Count - 1)
                     ' A line is sent only when it is checked and both line code (column 3) and
                     ' part number (column 4) are non-empty.
-                    If (.Rows(lineItem).Cells(0).Value = True) AndAlso ((.Rows(lineItem).Cells(3).Value <> "") And (.Rows(lineItem).Cells(4).Value <> "")) Then
+                    If (.Rows(lineItem).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).Value = True) AndAlso ((.Rows(lineItem).Cells(eGrdPartViewColumns.GrdPartViewColumns_LineCode).Value <> "") And (.Rows(lineItem).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Value <> "")) Then
                         ' The array grows by one for each qualifying line. If no line qualifies,
                         ' parts stays Nothing and Index stays 0.
                         ReDim Preserve parts(Index)
                         parts(Index) = New CQInformationServerCtrl.WLOS.PartId
-                        parts(Index).line = .Rows(lineItem).Cells(3).Value
-                        parts(Index).number = .Rows(lineItem).Cells(4).Value
+                        parts(Index).line = .Rows(lineItem).Cells(eGrdPartViewColumns.GrdPartViewColumns_LineCode).Value
+                        parts(Index).number = .Rows(lineItem).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Value
                         Index = Index + 1
                     End If
                 Next

@@ -217,42 +217,42 @@ Partial Public Class InteropUserControl
             ' CustPrice, 11 ListPrice, 12 to 17 store quantities and sales class.
             With grdPV
                 For i = 0 To .Rows.Count - 1
-                    If .Rows(i).Cells(0).Value = True Then
+                    If .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).Value = True Then
                         ' Same argument order as the tree path: line code first, then part number.
-                        RowIndex = oPartItemsSet.FindPartItemByPartNumAndLineCode(.Rows(i).Cells(3).Value, .Rows(i).Cells(4).Value)
+                        RowIndex = oPartItemsSet.FindPartItemByPartNumAndLineCode(.Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_LineCode).Value, .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Value)
                         If RowIndex <> -1 Then
-                            QTY = FormatNumber(.Rows(i).Cells(2).Value)
+                            QTY = FormatNumber(.Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Qty).Value)
                             oPartItemsSet.Item(RowIndex).QTY = oPartItemsSet.Item(RowIndex).QTY + QTY
                         Else
                             pPart = New PartInvItem
-                            pPart.Info = .Rows(i).Cells(1).Value
-                            pPart.QTY = .Rows(i).Cells(2).Value
-                            pPart.Linecode = .Rows(i).Cells(3).Value
-                            pPart.Partnumber = .Rows(i).Cells(4).Value
+                            pPart.Info = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Info).Value
+                            pPart.QTY = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Qty).Value
+                            pPart.Linecode = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_LineCode).Value
+                            pPart.Partnumber = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Value
                             If My.Settings.USEPARTDESCRIPTION Then
-                                pPart.PartDescription = .Rows(i).Cells(5).Value
+                                pPart.PartDescription = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartDesc).Value
                             Else
                                 ' The row Tag must hold a PartInvItem; otherwise TryCast yields
                                 ' Nothing and the failure is shown through the catch below.
                                 pPart.PartDescription = TryCast(.Rows(i).Tag, PartInvItem).ItemDescription & " " & TryCast(.Rows(i).Tag, PartInvItem).ItemPosition
                             End If
 
-                            pPart.Manufacturer = .Rows(i).Cells(6).Value
-                            pPart.CQListPrice = .Rows(i).Cells(7).Value
-                            pPart.ListPrice = .Rows(i).Cells(11).Value
-                            pPart.Cost = .Rows(i).Cells(8).Value
-                            pPart.Core = .Rows(i).Cells(9).Value
-                            pPart.CustPrice = .Rows(i).Cells(10).Value
-                            pPart.MyQOH = .Rows(i).Cells(12).Value
-                            pPart.StoreQty = .Rows(i).Cells(13).Value
-                            pPart.NetworkQty = .Rows(i).Cells(14).Value
-                            pPart.DCQty = .Rows(i).Cells(15).Value
-                            pPart.PerCarQty = .Rows(i).Cells(16).Value
-                            pPart.SalesClass = .Rows(i).Cells(17).Value
+                            pPart.Manufacturer = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Manufacturer).Value
+                            pPart.CQListPrice = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQList).Value
+                            pPart.ListPrice = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_List).Value
+                            pPart.Cost = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCost).Value
+                            pPart.Core = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCore).Value
+                            pPart.CustPrice = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CustPrice).Value
+                            pPart.MyQOH = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_MyQoh).Value
+                            pPart.StoreQty = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQStoreQty).Value
+                            pPart.NetworkQty = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQNetworkQty).Value
+                            pPart.DCQty = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQDCQty).Value
+                            pPart.PerCarQty = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CarQty).Value
+                            pPart.SalesClass = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_InvSC).Value
                             pPart.Status = PartInvItem.ePartStatus.ePartStatus_NONE
                             ' Image info travels on the part number cell, where
                             ' grdOrder_CellContentClick reads it back from column 4.
-                            pPart.ImageInfo = .Rows(i).Cells(4).Tag
+                            pPart.ImageInfo = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Tag
                             ' Because of the separator, this fallback is never an empty string.
                             If pPart.PartDescription = String.Empty Then
                                 pPart.PartDescription = TryCast(.Rows(i).Tag, PartInvItem).ItemDescription & " " & TryCast(.Rows(i).Tag, PartInvItem).ItemPosition
@@ -262,7 +262,7 @@ Partial Public Class InteropUserControl
                             pPart.ItemDescription = TryCast(.Rows(i).Tag, PartInvItem).ItemDescription
                             pPart.CustomExportInfo = GetCustomExportInfo(pPart)
                             oPartItemsSet.AddToSet(pPart)
-                            .Rows(i).Cells(0).Value = False
+                            .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).Value = False
                         End If
 
                     End If
@@ -299,30 +299,30 @@ Partial Public Class InteropUserControl
                     i = FindIfPartItemInOrder(oPart.Linecode, oPart.Partnumber)
                     If i = -1 Then
                         i = grdOrder.Rows.Add()
-                        .Rows(i).Cells(1).Value = oPart.Info
-                        .Rows(i).Cells(2).Value = oPart.QTY
-                        .Rows(i).Cells(3).Value = oPart.Linecode
-                        .Rows(i).Cells(4).Value = oPart.Partnumber
-                        .Rows(i).Cells(5).Value = oPart.PartDescription
-                        .Rows(i).Cells(6).Value = oPart.Manufacturer
-                        .Rows(i).Cells(7).Value = oPart.CQListPrice  'replaces old cost
-                        .Rows(i).Cells(11).Value = oPart.ListPrice
-                        .Rows(i).Cells(8).Value = oPart.Cost
-                        .Rows(i).Cells(9).Value = oPart.Core
-                        .Rows(i).Cells(10).Value = oPart.CustPrice
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Info).Value = oPart.Info
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Qty).Value = oPart.QTY
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_LineCode).Value = oPart.Linecode
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Value = oPart.Partnumber
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartDesc).Value = oPart.PartDescription
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Manufacturer).Value = oPart.Manufacturer
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQList).Value = oPart.CQListPrice  'replaces old cost
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_List).Value = oPart.ListPrice
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCost).Value = oPart.Cost
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCore).Value = oPart.Core
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CustPrice).Value = oPart.CustPrice
                         'Additional Store Info
-                        .Rows(i).Cells(12).Value = oPart.MyQOH
-                        .Rows(i).Cells(13).Value = oPart.StoreQty
-                        .Rows(i).Cells(14).Value = oPart.NetworkQty
-                        .Rows(i).Cells(15).Value = oPart.DCQty
-                        .Rows(i).Cells(16).Value = oPart.PerCarQty
-                        .Rows(i).Cells(17).Value = oPart.SalesClass
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_MyQoh).Value = oPart.MyQOH
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQStoreQty).Value = oPart.StoreQty
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQNetworkQty).Value = oPart.NetworkQty
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQDCQty).Value = oPart.DCQty
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CarQty).Value = oPart.PerCarQty
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_InvSC).Value = oPart.SalesClass
                         ' New rows start checked, so they count in UpdateTotals.
-                        .Rows(i).Cells(0).Value = True  'Default to check it
-                        .Rows(i).Cells(4).Tag = oPart.ImageInfo ' attach this information to the partnumber cell
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).Value = True  'Default to check it
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Tag = oPart.ImageInfo ' attach this information to the partnumber cell
                         .Rows(i).Tag = oPart 'attach this information to the Row
                     Else
-                        .Rows(i).Cells(2).Value = oPart.QTY
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Qty).Value = oPart.QTY
                     End If
                 Next
             End With
@@ -380,11 +380,11 @@ Partial Public Class InteropUserControl
         Try
             With grdOrder
                 For i = 0 To .Rows.Count - 1
-                    If .Rows(i).Cells(0).Value = True Then
+                    If .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).Value = True Then
                         ' Line total is quantity (column 2) times column 8, which
                         ' AddPartsToOrderGrid fills with Cost. For example, 3 × 12.50 = 37.50.
                         ' Unchecked rows add nothing.
-                        LineTotal = FormatStrToDec(.Rows(i).Cells(2).Value) * FormatStrToDec(grdOrder.Rows(i).Cells(8).Value)
+                        LineTotal = FormatStrToDec(.Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Qty).Value) * FormatStrToDec(grdOrder.Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCost).Value)
                         POTotal = POTotal + LineTotal
                     End If
                 Next
@@ -400,7 +400,7 @@ Partial Public Class InteropUserControl
 
     Private Sub grdOrder_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles grdOrder.CellBeginEdit
         ' Only the check box and quantity columns can be edited.
-        If e.ColumnIndex <> 0 And e.ColumnIndex <> 2 Then
+        If e.ColumnIndex <> eGrdPartViewColumns.GrdPartViewColumns_Select And e.ColumnIndex <> eGrdPartViewColumns.GrdPartViewColumns_Qty Then
             e.Cancel = True
         End If
 
@@ -421,7 +421,7 @@ Partial Public Class InteropUserControl
             ' A header click has RowIndex -1.
             If e.RowIndex = -1 Then Exit Sub
             Select Case e.ColumnIndex
-                Case 4
+                Case eGrdPartViewColumns.GrdPartViewColumns_PartNumber
                     If grdOrder.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag Is Nothing Then
                         Exit Sub
                     Else
@@ -443,12 +443,12 @@ Partial Public Class InteropUserControl
                         Exit Sub
                     End If
 
-                Case 0  ' User Can Check/UnCheck items to process later
-                    grdOrder.Rows(e.RowIndex).Cells(4).Selected = True
+                Case eGrdPartViewColumns.GrdPartViewColumns_Select  ' User Can Check/UnCheck items to process later
+                    grdOrder.Rows(e.RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Selected = True
                     grdOrder.Rows(e.RowIndex).Cells(e.ColumnIndex).Selected = True
-                Case 1
-                Case 2
-                Case 3
+                Case eGrdPartViewColumns.GrdPartViewColumns_Info
+                Case eGrdPartViewColumns.GrdPartViewColumns_Qty
+                Case eGrdPartViewColumns.GrdPartViewColumns_LineCode
                 Case Else
             End Select
 
@@ -460,7 +460,7 @@ Partial Public Class InteropUserControl
     End Sub
 
     Private Sub grdOrder_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdOrder.CellEndEdit
-        If e.ColumnIndex = 2 Then
+        If e.ColumnIndex = eGrdPartViewColumns.GrdPartViewColumns_Qty Then
             If Not IsNumeric(grdOrder.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
                 ' A non-numeric quantity is reset to 1 so the total stays computable.
                 grdOrder.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "1"

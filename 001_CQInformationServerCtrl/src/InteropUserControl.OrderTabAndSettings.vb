@@ -41,18 +41,18 @@ Partial Public Class InteropUserControl
             With grd
                 For Counter = 0 To (.Rows.Count - 1)
                     ' Column 0 is the check box. Only checked rows are considered.
-                    If (.Rows(Counter).Cells(0).Value = True) Then
+                    If (.Rows(Counter).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).Value = True) Then
                         'Valid line and part number required.
-                        If (.Rows(Counter).Cells(3).Value <> "") And (.Rows(Counter).Cells(4).Value <> "") Then
+                        If (.Rows(Counter).Cells(eGrdPartViewColumns.GrdPartViewColumns_LineCode).Value <> "") And (.Rows(Counter).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Value <> "") Then
                             ' The array grows by one per accepted row and stays Nothing when no
                             ' row qualifies.
                             ReDim Preserve poaOrderedObjects(iPartCount)
                             poaOrderedObjects(iPartCount) = New WLOS.PartOrder
                             poaOrderedObjects(iPartCount).id = New WLOS.PartId
-                            poaOrderedObjects(iPartCount).id.line = .Rows(Counter).Cells(3).Value
-                            poaOrderedObjects(iPartCount).id.number = .Rows(Counter).Cells(4).Value
+                            poaOrderedObjects(iPartCount).id.line = .Rows(Counter).Cells(eGrdPartViewColumns.GrdPartViewColumns_LineCode).Value
+                            poaOrderedObjects(iPartCount).id.number = .Rows(Counter).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Value
                             ' Quantity comes from column 2.
-                            poaOrderedObjects(iPartCount).quantity = .Rows(Counter).Cells(2).Value 'quantity 
+                            poaOrderedObjects(iPartCount).quantity = .Rows(Counter).Cells(eGrdPartViewColumns.GrdPartViewColumns_Qty).Value 'quantity 
                             poaOrderedObjects(iPartCount).message = "" 'no message
                             iPartCount = iPartCount + 1
                         End If
@@ -278,41 +278,41 @@ Partial Public Class InteropUserControl
                             For j As Integer = 0 To (.Rows.Count - 1)
                                 iRow = j
                                 'Loop through all of the rows and find the one to update
-                                If (.Rows(iRow).Cells(3).Value = P1(i).id.line And .Rows(iRow).Cells(4).Value = P1(i).id.number) Then 'We are in the right row
+                                If (.Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_LineCode).Value = P1(i).id.line And .Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Value = P1(i).id.number) Then 'We are in the right row
                                     If P1(i).information IsNot Nothing Then 'Return a information structure
                                         'BuyPrice(s)
                                         If P1(i).information.buyPrice Is Nothing Then
                                             'No price received
                                         Else
-                                            .Rows(iRow).Cells(8).Value = P1(i).information.buyPrice.amount.ToString
+                                            .Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCost).Value = P1(i).information.buyPrice.amount.ToString
                                             ' The Tag holds the same buy price text as the cell
                                             ' value.
-                                            .Rows(iRow).Cells(8).Tag = P1(i).information.buyPrice.amount.ToString
+                                            .Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCost).Tag = P1(i).information.buyPrice.amount.ToString
                                         End If
 
                                         'Core Price(s)
                                         If P1(i).information.corePrice Is Nothing Then
                                             'No Price returned
                                         Else
-                                            .Rows(iRow).Cells(9).Value = P1(i).information.corePrice.amount.ToString
+                                            .Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCore).Value = P1(i).information.corePrice.amount.ToString
                                         End If
 
                                         ' Without an image the part number cell is made read-only.
                                         ' With one, the image is kept in the cell's Tag and the
                                         ' cell is drawn blue and underlined.
                                         If P1(i).information.image Is Nothing Then 'No image available therefore disable the part number for the part.
-                                            .Rows(iRow).Cells(4).Style.Font = New System.Drawing.Font("Arial", 9, FontStyle.Regular)
-                                            .Rows(iRow).Cells(4).ReadOnly = True
+                                            .Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Style.Font = New System.Drawing.Font("Arial", 9, FontStyle.Regular)
+                                            .Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).ReadOnly = True
                                         Else
-                                            .Rows(iRow).Cells(4).Tag = P1(i).information.image
-                                            .Rows(iRow).Cells(4).Style.ForeColor = Color.Blue
-                                            .Rows(iRow).Cells(4).Style.Font = New System.Drawing.Font("Arial", 10, FontStyle.Underline)
+                                            .Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Tag = P1(i).information.image
+                                            .Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Style.ForeColor = Color.Blue
+                                            .Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Style.Font = New System.Drawing.Font("Arial", 10, FontStyle.Underline)
                                         End If
 
                                         If P1(i).information.listPrice Is Nothing Then
                                             'No List Price (s) returned
                                         Else
-                                            .Rows(iRow).Cells(7).Value = P1(i).information.listPrice.amount.ToString
+                                            .Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQList).Value = P1(i).information.listPrice.amount.ToString
                                         End If
 
                                         If P1(i).information.location Is Nothing Then
@@ -333,9 +333,9 @@ Partial Public Class InteropUserControl
                                             Next
                                             ' Columns 13, 14 and 15 hold ss, sn and dc in that
                                             ' order.
-                                            .Rows(iRow).Cells(13).Value = decSSQty.ToString 'ss
-                                            .Rows(iRow).Cells(14).Value = decSNQty.ToString 'sn
-                                            .Rows(iRow).Cells(15).Value = decDCQty.ToString 'dc
+                                            .Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQStoreQty).Value = decSSQty.ToString 'ss
+                                            .Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQNetworkQty).Value = decSNQty.ToString 'sn
+                                            .Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQDCQty).Value = decDCQty.ToString 'dc
                                         End If
 
                                         If P1(i).information.note Is Nothing Then
@@ -350,11 +350,11 @@ Partial Public Class InteropUserControl
                                             Next
 
                                             If sPartnotes <> String.Empty Then
-                                                .Rows(iRow).Cells(5).Value = TryCast(.Rows(iRow).Tag, PartInvItem).PartDescription & vbCrLf & sPartnotes
+                                                .Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartDesc).Value = TryCast(.Rows(iRow).Tag, PartInvItem).PartDescription & vbCrLf & sPartnotes
                                             End If
                                         End If
                                         'PerCar QTY
-                                        .Rows(iRow).Cells(16).Value = IIf(P1(i).information.perCarQuantity Is Nothing, 0, P1(i).information.perCarQuantity)
+                                        .Rows(iRow).Cells(eGrdPartViewColumns.GrdPartViewColumns_CarQty).Value = IIf(P1(i).information.perCarQuantity Is Nothing, 0, P1(i).information.perCarQuantity)
                                     End If
                                 End If
                             Next
@@ -380,11 +380,11 @@ Partial Public Class InteropUserControl
                 For i As Integer = 0 To (.Rows.Count - 1)
                     ' Every part item that matches the row is updated, and the quantity is taken
                     ' from column 2.
-                    If .Rows(i).Cells(0).Value = True Then 'This means the row is selected
+                    If .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).Value = True Then 'This means the row is selected
                         For Each pitem In oPartItemsSet.GetPartItemsCol
-                            If .Rows(i).Cells(3).Value = pitem.Linecode And .Rows(i).Cells(4).Value = pitem.Partnumber Then
+                            If .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_LineCode).Value = pitem.Linecode And .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Value = pitem.Partnumber Then
                                 pitem.Status = sStatus
-                                pitem.QTY = .Rows(i).Cells(2).Value
+                                pitem.QTY = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Qty).Value
                             End If
                         Next
                     End If
@@ -409,7 +409,7 @@ Partial Public Class InteropUserControl
             'Loop through all of the rows of the order grid and look for the part item
             With grdOrder
                 For i As Integer = 0 To (.Rows.Count - 1)
-                    If (.Rows(i).Cells(4).Value = sPartnumber And .Rows(i).Cells(3).Value = sLinecode) Then
+                    If (.Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Value = sPartnumber And .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_LineCode).Value = sLinecode) Then
                         'Found the partitem
                         FindIfPartItemInOrder = i
                     End If
@@ -630,14 +630,14 @@ Partial Public Class InteropUserControl
                 For Counter = 0 To (My.Settings.CUSTOMEXPORT.Count - 1)
                     If My.Settings.CUSTOMEXPORT(Counter) = True Then
                         Select Case Counter
-                            Case 0
+                            Case eCustomExportInfoSettings.eCustomExportInfoSettings_ItemTypeDesc
                                 oPartItem.CustomExportInfo = oPartItem.CustomExportInfo & " " & oPartItem.ItemDescription
-                            Case 1
+                            Case eCustomExportInfoSettings.eCustomExportInfoSettings_ItemTypePosition
                                 oPartItem.CustomExportInfo = oPartItem.CustomExportInfo & " " & oPartItem.ItemPosition
-                            Case 2
+                            Case eCustomExportInfoSettings.eCustomExportInfoSettings_Manufacturer
                                 'New field item Mfg
                                 oPartItem.CustomExportInfo = oPartItem.CustomExportInfo & " " & oPartItem.Manufacturer
-                            Case 3
+                            Case eCustomExportInfoSettings.eCustomExportInfoSettings_Notes
                                 'New field - Note
                                 oPartItem.CustomExportInfo = oPartItem.CustomExportInfo & " " & oPartItem.Note
                             Case Else

@@ -37,26 +37,26 @@ Partial Public Class InteropUserControl
             End If
             With grd
                 RetPart = New PartInvItem
-                RetPart.Info = .Rows(i).Cells(1).Value
-                RetPart.QTY = .Rows(i).Cells(2).Value
-                RetPart.Linecode = .Rows(i).Cells(3).Value
-                RetPart.Partnumber = .Rows(i).Cells(4).Value
-                RetPart.PartDescription = .Rows(i).Cells(5).Value
-                RetPart.Manufacturer = .Rows(i).Cells(6).Value
-                RetPart.CQListPrice = .Rows(i).Cells(7).Value
-                RetPart.ListPrice = .Rows(i).Cells(11).Value
-                RetPart.Cost = .Rows(i).Cells(8).Value
-                RetPart.Core = .Rows(i).Cells(9).Value
-                RetPart.CustPrice = .Rows(i).Cells(10).Value
-                RetPart.MyQOH = .Rows(i).Cells(12).Value
-                RetPart.StoreQty = .Rows(i).Cells(13).Value
-                RetPart.NetworkQty = .Rows(i).Cells(14).Value
-                RetPart.DCQty = .Rows(i).Cells(15).Value
-                RetPart.PerCarQty = .Rows(i).Cells(16).Value
-                RetPart.SalesClass = .Rows(i).Cells(17).Value
+                RetPart.Info = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Info).Value
+                RetPart.QTY = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Qty).Value
+                RetPart.Linecode = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_LineCode).Value
+                RetPart.Partnumber = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Value
+                RetPart.PartDescription = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartDesc).Value
+                RetPart.Manufacturer = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Manufacturer).Value
+                RetPart.CQListPrice = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQList).Value
+                RetPart.ListPrice = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_List).Value
+                RetPart.Cost = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCost).Value
+                RetPart.Core = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCore).Value
+                RetPart.CustPrice = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CustPrice).Value
+                RetPart.MyQOH = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_MyQoh).Value
+                RetPart.StoreQty = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQStoreQty).Value
+                RetPart.NetworkQty = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQNetworkQty).Value
+                RetPart.DCQty = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQDCQty).Value
+                RetPart.PerCarQty = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CarQty).Value
+                RetPart.SalesClass = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_InvSC).Value
                 ' The part-number cell's Tag holds the part's image array, the same one the click
                 ' and mouse-move handlers read.
-                RetPart.ImageInfo = .Rows(i).Cells(4).Tag
+                RetPart.ImageInfo = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Tag
                 RetPart.Status = PartInvItem.ePartStatus.ePartStatus_NONE
             End With
             Return RetPart
@@ -81,14 +81,14 @@ Partial Public Class InteropUserControl
             If e.RowIndex = -1 Then Exit Sub
             With grdPV
                 Select Case e.ColumnIndex
-                    Case 0
+                    Case eGrdPartViewColumns.GrdPartViewColumns_Select
                         ' The part-number cell is selected first, then the clicked cell, so the
                         ' clicked cell ends up as the last one selected.
-                        .Rows(e.RowIndex).Cells(4).Selected = True
+                        .Rows(e.RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Selected = True
                         .Rows(e.RowIndex).Cells(e.ColumnIndex).Selected = True
-                    Case 1, 2, 3
+                    Case eGrdPartViewColumns.GrdPartViewColumns_Info, eGrdPartViewColumns.GrdPartViewColumns_Qty, eGrdPartViewColumns.GrdPartViewColumns_LineCode
                         ' ignore
-                    Case 4
+                    Case eGrdPartViewColumns.GrdPartViewColumns_PartNumber
                         If .Rows(e.RowIndex).Cells(e.ColumnIndex).Tag Is Nothing Then
                             ' no images
                             Exit Select
@@ -416,7 +416,7 @@ Partial Public Class InteropUserControl
 
     Private Sub grdPV_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdPV.CellEndEdit
         ' validate the quantity part
-        If e.ColumnIndex = 2 Then
+        If e.ColumnIndex = eGrdPartViewColumns.GrdPartViewColumns_Qty Then
             If Not IsNumeric(grdPV.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
                 grdPV.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "1"
 
@@ -436,12 +436,12 @@ Partial Public Class InteropUserControl
             ' The menu's part actions read SelectedRows: the clicked cell becomes the current one,
             ' which selects its row alone (selecting a cell alone leaves the row out under Mono).
             grdPV.CurrentCell = grdPV.Rows(e.RowIndex).Cells(e.ColumnIndex)
-            grdPV.Rows(e.RowIndex).Cells(4).Selected = True
+            grdPV.Rows(e.RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Selected = True
             grdPV.Rows(e.RowIndex).Cells(e.ColumnIndex).Selected = True
             Me.MenuItemAddLabourToRO.Text = "Place Selected " & _LaborString_US_CAN & " On RO"
             ' Buttons follow the quantity on hand in column 12; Val turns a non-numeric value into
             ' 0.
-            EnableDisableCatUIButtons(Val(grdPV.Rows(e.RowIndex).Cells(12).Value))
+            EnableDisableCatUIButtons(Val(grdPV.Rows(e.RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_MyQoh).Value))
 
             Dim dgv As DataGridView = CType(sender, DataGridView)
             Dim p As System.Drawing.Point = dgv.PointToClient(Control.MousePosition)
@@ -501,10 +501,10 @@ Partial Public Class InteropUserControl
         Dim HTI As DataGridView.HitTestInfo = grdPV.HitTest(e.X, e.Y)
         ' Header clicks and read-only check cells are ignored.
         If HTI.RowIndex = -1 Then Exit Sub
-        If grdPV.Rows(HTI.RowIndex).Cells(0).ReadOnly Then Exit Sub
+        If grdPV.Rows(HTI.RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).ReadOnly Then Exit Sub
 
         ' Flips the check value; the cell is expected to hold a Boolean.
-        grdPV.Rows(HTI.RowIndex).Cells(0).Value = Not grdPV.Rows(HTI.RowIndex).Cells(0).Value
+        grdPV.Rows(HTI.RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).Value = Not grdPV.Rows(HTI.RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).Value
     End Sub
 
     ''' <summary>
@@ -516,7 +516,7 @@ Partial Public Class InteropUserControl
         If p.RowIndex = -1 Then Exit Sub
         With grd
             Select Case p.ColumnIndex
-                Case 4
+                Case eGrdPartViewColumns.GrdPartViewColumns_PartNumber
                     If grd.Rows(p.RowIndex).Cells(p.ColumnIndex).Tag IsNot Nothing Then
                         grd.Cursor = Cursors.Hand
                     Else
@@ -525,12 +525,12 @@ Partial Public Class InteropUserControl
                 ' Stock tooltips are built on hover from the Information object in the cell's Tag:
                 ' column 13 is store (ss), 14 network (sn) and 15 DC (dc). TryCast gives Nothing
                 ' when the Tag holds something else. The cursor is left as it is in these columns.
-                Case 13
-                    grd.Rows(p.RowIndex).Cells(13).ToolTipText = SetLocationPer(WLPART.LocationType.ss, TryCast(grd.Rows(p.RowIndex).Cells(13).Tag, WLPART.Information))
-                Case 14
-                    grd.Rows(p.RowIndex).Cells(14).ToolTipText = SetLocationPer(WLPART.LocationType.sn, TryCast(grd.Rows(p.RowIndex).Cells(14).Tag, WLPART.Information))
-                Case 15
-                    grd.Rows(p.RowIndex).Cells(15).ToolTipText = SetLocationPer(WLPART.LocationType.dc, TryCast(grd.Rows(p.RowIndex).Cells(15).Tag, WLPART.Information))
+                Case eGrdPartViewColumns.GrdPartViewColumns_CQStoreQty
+                    grd.Rows(p.RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQStoreQty).ToolTipText = SetLocationPer(WLPART.LocationType.ss, TryCast(grd.Rows(p.RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQStoreQty).Tag, WLPART.Information))
+                Case eGrdPartViewColumns.GrdPartViewColumns_CQNetworkQty
+                    grd.Rows(p.RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQNetworkQty).ToolTipText = SetLocationPer(WLPART.LocationType.sn, TryCast(grd.Rows(p.RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQNetworkQty).Tag, WLPART.Information))
+                Case eGrdPartViewColumns.GrdPartViewColumns_CQDCQty
+                    grd.Rows(p.RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQDCQty).ToolTipText = SetLocationPer(WLPART.LocationType.dc, TryCast(grd.Rows(p.RowIndex).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQDCQty).Tag, WLPART.Information))
                 Case Else
                     grd.Cursor = Cursors.Default
             End Select
@@ -689,7 +689,7 @@ Partial Public Class InteropUserControl
 
     Private Sub grdLab_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles grdLab.CellBeginEdit
         ' Only column 0 of the labour grid can be edited.
-        If Not e.ColumnIndex = 0 Then
+        If Not e.ColumnIndex = eGrdLaborViewColumns.eGrdLaborViewColumns_Select Then
             e.Cancel = True
         End If
     End Sub

@@ -53,9 +53,9 @@ Partial Public Class InteropUserControl
       ' reading the grid can tell them apart by the tag's type.
       If PassId Is Nothing Then
         lRowId = grdPV.Rows.Add()
-        grdPV.Rows(lRowId).Cells(1).Value = "No Part Found"
-        grdPV.Rows(lRowId).Cells(6).Value = "No Part Found"
-        grdPV.Rows(lRowId).Cells(0).ReadOnly = True
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_Info).Value = "No Part Found"
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_Manufacturer).Value = "No Part Found"
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).ReadOnly = True
         ' Putting a plain text box cell in column 0 gives this text-only row no column-0 control
         ' of its own.
         SetTextCell(grdPV, lRowId)
@@ -69,16 +69,16 @@ Partial Public Class InteropUserControl
 
             lRowId = grdPV.Rows.Add()
             grdPV.Rows(lRowId).DefaultCellStyle.BackColor = System.Drawing.Color.FromArgb(210, 230, 244)
-            grdPV.Rows(lRowId).Cells(1).Value = "Alternate  to " & MainPart.line & " " & MainPart.number
-            grdPV.Rows(lRowId).Cells(6).Value = "Alternate  to " & MainPart.line & " " & MainPart.number
+            grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_Info).Value = "Alternate  to " & MainPart.line & " " & MainPart.number
+            grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_Manufacturer).Value = "Alternate  to " & MainPart.line & " " & MainPart.number
             SetTextCell(grdPV, lRowId)
             grdPV.Rows(lRowId).Tag = "HMrg"
           Case ePartType.ePartType_SUPERSESSION
 
             lRowId = grdPV.Rows.Add()
             grdPV.Rows(lRowId).DefaultCellStyle.BackColor = System.Drawing.Color.FromArgb(240, 219, 210)
-            grdPV.Rows(lRowId).Cells(1).Value = "Supersession to " & MainPart.line & " " & MainPart.number
-            grdPV.Rows(lRowId).Cells(6).Value = "Supersession to " & MainPart.line & " " & MainPart.number
+            grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_Info).Value = "Supersession to " & MainPart.line & " " & MainPart.number
+            grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_Manufacturer).Value = "Supersession to " & MainPart.line & " " & MainPart.number
             SetTextCell(grdPV, lRowId)
             grdPV.Rows(lRowId).Tag = "HMrg"
         End Select
@@ -87,21 +87,21 @@ Partial Public Class InteropUserControl
         ' the description row is added.
         lRowId = grdPV.Rows.Add()
         ' Column 2 starts at 1. It is one of the two columns that CellBeginEdit leaves editable.
-        grdPV.Rows(lRowId).Cells(2).Value = 1
-        grdPV.Rows(lRowId).Cells(3).Value = PassId.line
-        grdPV.Rows(lRowId).Cells(4).Value = PassId.number
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_Qty).Value = 1
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_LineCode).Value = PassId.line
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Value = PassId.number
       End If
 
-      grdPV.Rows(lRowId).Cells(5).Value = IIf(PassDesc Is Nothing, "N/A", PassDesc)
-      grdPV.Rows(lRowId).Cells(6).Value = IIf(PassMan Is Nothing, "N/A", PassMan)
+      grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartDesc).Value = IIf(PassDesc Is Nothing, "N/A", PassDesc)
+      grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_Manufacturer).Value = IIf(PassMan Is Nothing, "N/A", PassMan)
 
       If PassInfo Is Nothing Then
       ElseIf PassInfo.buyPrice Is Nothing Then
       Else
         ' The value is written as text. Cost is read back from this cell, so Cost stays empty when
         ' there is no buy price.
-        grdPV.Rows(lRowId).Cells(8).Value = (PassInfo.buyPrice.amount.ToString)
-        grdPV.Rows(lRowId).Cells(8).Tag = (PassInfo.buyPrice.amount.ToString)
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCost).Value = (PassInfo.buyPrice.amount.ToString)
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCost).Tag = (PassInfo.buyPrice.amount.ToString)
       End If
 
       If PassInfo Is Nothing Then
@@ -109,7 +109,7 @@ Partial Public Class InteropUserControl
       ElseIf PassInfo.corePrice Is Nothing Then
         'do  nothing
       Else
-        grdPV.Rows(lRowId).Cells(9).Value = PassInfo.corePrice.amount.ToString
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCore).Value = PassInfo.corePrice.amount.ToString
       End If
 
       If PassInfo Is Nothing Then
@@ -117,12 +117,12 @@ Partial Public Class InteropUserControl
       ElseIf PassInfo.image Is Nothing Then
         ' Without an image, column 4 is read-only and plain. With one, the image sits in the
         ' cell's Tag and is styled as a link.
-        grdPV.Rows(lRowId).Cells(5).Style.Font = New System.Drawing.Font("Arial", 9, FontStyle.Regular)
-        grdPV.Rows(lRowId).Cells(4).ReadOnly = True
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartDesc).Style.Font = New System.Drawing.Font("Arial", 9, FontStyle.Regular)
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).ReadOnly = True
       Else
-        grdPV.Rows(lRowId).Cells(4).Tag = PassInfo.image
-        grdPV.Rows(lRowId).Cells(4).Style.ForeColor = Color.Blue
-        grdPV.Rows(lRowId).Cells(4).Style.Font = New System.Drawing.Font("Arial", 10, FontStyle.Underline)
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Tag = PassInfo.image
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Style.ForeColor = Color.Blue
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Style.Font = New System.Drawing.Font("Arial", 10, FontStyle.Underline)
       End If
 
       If PassInfo Is Nothing Then
@@ -130,7 +130,7 @@ Partial Public Class InteropUserControl
       ElseIf PassInfo.listPrice Is Nothing Then
         'do nothing
       Else
-        grdPV.Rows(lRowId).Cells(7).Value = PassInfo.listPrice.amount.ToString
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQList).Value = PassInfo.listPrice.amount.ToString
       End If
 
       If PassInfo Is Nothing Then
@@ -160,12 +160,12 @@ Partial Public Class InteropUserControl
 
         ' Columns 13, 14 and 15 hold the ss, sn and dc totals. Each of their tags holds the whole
         ' PassInfo.
-        grdPV.Rows(lRowId).Cells(13).Value = SS.ToString
-        grdPV.Rows(lRowId).Cells(13).Tag = PassInfo
-        grdPV.Rows(lRowId).Cells(14).Value = SN.ToString
-        grdPV.Rows(lRowId).Cells(14).Tag = PassInfo
-        grdPV.Rows(lRowId).Cells(15).Value = DC.ToString
-        grdPV.Rows(lRowId).Cells(15).Tag = PassInfo
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQStoreQty).Value = SS.ToString
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQStoreQty).Tag = PassInfo
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQNetworkQty).Value = SN.ToString
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQNetworkQty).Tag = PassInfo
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQDCQty).Value = DC.ToString
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQDCQty).Tag = PassInfo
 
       End If
 
@@ -188,7 +188,7 @@ Partial Public Class InteropUserControl
         'do nothing
       Else
         ' A missing per-car quantity shows as 0.
-        grdPV.Rows(lRowId).Cells(16).Value = IIf(PassInfo.perCarQuantity Is Nothing, 0, PassInfo.perCarQuantity)
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_CarQty).Value = IIf(PassInfo.perCarQuantity Is Nothing, 0, PassInfo.perCarQuantity)
       End If
 
 
@@ -197,8 +197,8 @@ Partial Public Class InteropUserControl
       oPartInvItem.MyQOH = 0
       oPartInvItem.Partnumber = PassId.number
       oPartInvItem.Linecode = PassId.line
-      oPartInvItem.Cost = grdPV.Rows(lRowId).Cells(8).Value
-      oPartInvItem.CQListPrice = grdPV.Rows(lRowId).Cells(7).Value
+      oPartInvItem.Cost = grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCost).Value
+      oPartInvItem.CQListPrice = grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQList).Value
       ' This uses the catalogue description and position, not PassDesc or the manufacturer text.
       oPartInvItem.PartDescription = ItemDescription & " " & ItemPosition
       ' Handlers run before RaiseEvent returns. They fill CustPrice, ListPrice, MyQOH and
@@ -206,14 +206,14 @@ Partial Public Class InteropUserControl
       ' nothing runs and those members keep their defaults.
       RaiseEvent GetInventoryItem(oPartInvItem)
 
-      grdPV.Rows(lRowId).Cells(10).Value = oPartInvItem.CustPrice
-      grdPV.Rows(lRowId).Cells(11).Value = oPartInvItem.ListPrice
-      grdPV.Rows(lRowId).Cells(12).Value = oPartInvItem.MyQOH
+      grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_CustPrice).Value = oPartInvItem.CustPrice
+      grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_List).Value = oPartInvItem.ListPrice
+      grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_MyQoh).Value = oPartInvItem.MyQOH
       If oPartInvItem.MyQOH > 0 Then
         grdPV.Rows(lRowId).DefaultCellStyle.ForeColor = Color.Green
       End If
 
-      grdPV.Rows(lRowId).Cells(17).Value = oPartInvItem.SalesClass
+      grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_InvSC).Value = oPartInvItem.SalesClass
 
       'PASS ITEM DESCRIPTION AND POSITION
       oPartInvItem.ItemDescription = ItemDescription
@@ -228,9 +228,9 @@ Partial Public Class InteropUserControl
         lRowId = grdPV.Rows.Add()
         ' The new row copies the back colour of the row just above it, which here is the part row.
         grdPV.Rows(lRowId).DefaultCellStyle.BackColor = grdPV.Rows(lRowId - 1).DefaultCellStyle.BackColor
-        grdPV.Rows(lRowId).Cells(1).Value = IIf(PassDesc Is Nothing, "N/A", PassDesc)
-        grdPV.Rows(lRowId).Cells(6).Value = IIf(PassDesc Is Nothing, "N/A", PassDesc)
-        grdPV.Rows(lRowId).Cells(0).ReadOnly = True
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_Info).Value = IIf(PassDesc Is Nothing, "N/A", PassDesc)
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_Manufacturer).Value = IIf(PassDesc Is Nothing, "N/A", PassDesc)
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).ReadOnly = True
         SetTextCell(grdPV, lRowId)
         grdPV.Rows(lRowId).Tag = "HMrg"
       End If
@@ -239,9 +239,9 @@ Partial Public Class InteropUserControl
 
         lRowId = grdPV.Rows.Add()
         grdPV.Rows(lRowId).DefaultCellStyle.BackColor = grdPV.Rows(lRowId - 1).DefaultCellStyle.BackColor
-        grdPV.Rows(lRowId).Cells(1).Value = sNote
-        grdPV.Rows(lRowId).Cells(6).Value = sNote
-        grdPV.Rows(lRowId).Cells(0).ReadOnly = True
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_Info).Value = sNote
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_Manufacturer).Value = sNote
+        grdPV.Rows(lRowId).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).ReadOnly = True
         SetTextCell(grdPV, lRowId)
         grdPV.Rows(lRowId).Tag = "HMrg"
 
@@ -377,7 +377,7 @@ Partial Public Class InteropUserControl
 
   Private Sub grdPV_CellBeginEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles grdPV.CellBeginEdit
     ' Only columns 0 and 2 accept edits; every other column cancels the edit.
-    If e.ColumnIndex <> 0 And e.ColumnIndex <> 2 Then
+    If e.ColumnIndex <> eGrdPartViewColumns.GrdPartViewColumns_Select And e.ColumnIndex <> eGrdPartViewColumns.GrdPartViewColumns_Qty Then
       e.Cancel = True
     End If
   End Sub

@@ -22,14 +22,14 @@ Partial Public Class InteropUserControl
 
             For i = 0 To grdPV.Rows.Count - 1
                 With grdPV
-                    If .Rows(i).Cells(0).Value = True Then
+                    If .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).Value = True Then
                         nPartItem = New PartInvItem
-                        nPartItem.Info = .Rows(i).Cells(1).Value
-                        nPartItem.QTY = .Rows(i).Cells(2).Value
-                        nPartItem.Linecode = .Rows(i).Cells(3).Value
-                        nPartItem.Partnumber = .Rows(i).Cells(4).Value
+                        nPartItem.Info = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Info).Value
+                        nPartItem.QTY = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Qty).Value
+                        nPartItem.Linecode = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_LineCode).Value
+                        nPartItem.Partnumber = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartNumber).Value
                         If My.Settings.USEPARTDESCRIPTION = True Then
-                            nPartItem.PartDescription = .Rows(i).Cells(5).Value
+                            nPartItem.PartDescription = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_PartDesc).Value
                         Else
                             ' Every row's Tag must hold a PartInvItem. Otherwise TryCast gives
                             ' Nothing and the member access throws. The catch then shows the error
@@ -38,21 +38,21 @@ Partial Public Class InteropUserControl
                                 TryCast(.Rows(i).Tag, PartInvItem).ItemDescription & " " & _
                                 TryCast(.Rows(i).Tag, PartInvItem).ItemPosition
                         End If
-                        nPartItem.Manufacturer = .Rows(i).Cells(6).Value
+                        nPartItem.Manufacturer = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Manufacturer).Value
                         ' Column 7 holds CQListPrice and column 11 holds ListPrice. The cell
                         ' indexes do not follow the property order, so any change to the grid
                         ' columns must keep this mapping.
-                        nPartItem.CQListPrice = .Rows(i).Cells(7).Value
-                        nPartItem.ListPrice = .Rows(i).Cells(11).Value
-                        nPartItem.Cost = .Rows(i).Cells(8).Value
-                        nPartItem.Core = .Rows(i).Cells(9).Value
-                        nPartItem.CustPrice = .Rows(i).Cells(10).Value
-                        nPartItem.MyQOH = .Rows(i).Cells(12).Value
-                        nPartItem.StoreQty = .Rows(i).Cells(13).Value
-                        nPartItem.NetworkQty = .Rows(i).Cells(14).Value
-                        nPartItem.DCQty = .Rows(i).Cells(15).Value
-                        nPartItem.PerCarQty = .Rows(i).Cells(16).Value
-                        nPartItem.SalesClass = .Rows(i).Cells(17).Value
+                        nPartItem.CQListPrice = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQList).Value
+                        nPartItem.ListPrice = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_List).Value
+                        nPartItem.Cost = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCost).Value
+                        nPartItem.Core = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQCore).Value
+                        nPartItem.CustPrice = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CustPrice).Value
+                        nPartItem.MyQOH = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_MyQoh).Value
+                        nPartItem.StoreQty = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQStoreQty).Value
+                        nPartItem.NetworkQty = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQNetworkQty).Value
+                        nPartItem.DCQty = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CQDCQty).Value
+                        nPartItem.PerCarQty = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_CarQty).Value
+                        nPartItem.SalesClass = .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_InvSC).Value
                         nPartItem.Status = PartInvItem.ePartStatus.ePartStatus_PUT_ON_RO
                         ' VB compares Nothing as equal to String.Empty, so an empty cell also gets
                         ' the fallback. For example, "Brake Pad" and "Front" give "Brake Pad
@@ -73,7 +73,7 @@ Partial Public Class InteropUserControl
                         'Thought there was a problem but its just plain stupid return value of .Checked
                         'when one changes a selected node from checked to unchecked then the actual click
                         'event occurs and deselects the list. So set check = False now.
-                        .Rows(i).Cells(0).Value = False
+                        .Rows(i).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).Value = False
 
 
                     End If
@@ -175,7 +175,7 @@ Partial Public Class InteropUserControl
 
             For i = 0 To grdLab.Rows.Count - 1
                 With Me.grdLab
-                    If .Rows(i).Cells(0).Value = True Then
+                    If .Rows(i).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Select).Value = True Then
                         tmpNote = ""
                         ' The row Tag holds the note text, and CStr turns Nothing into "".
                         ' Apostrophes are removed and CR and LF each become a space, so the
@@ -187,7 +187,7 @@ Partial Public Class InteropUserControl
                         LaborItem = New LabItem
                         Dim loperation As String
 
-                        loperation = .Rows(i).Cells(2).Value
+                        loperation = .Rows(i).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).Value
                         loperation = Replace(loperation, "'", "")
                         loperation = Replace(loperation, vbCr, " ")
                         loperation = Replace(loperation, vbLf, " ")
@@ -199,14 +199,14 @@ Partial Public Class InteropUserControl
                         ' The phrase "All Applicable Models" is removed, then the result is
                         ' trimmed again to drop the spaces left around it.
                         LaborItem.Operation = Trim(Replace(LaborItem.Operation, "All Applicable Models", ""))
-                        LaborItem.Skill = .Rows(i).Cells(3).Value
-                        LaborItem.EstTime = .Rows(i).Cells(4).Value
+                        LaborItem.Skill = .Rows(i).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Skill).Value
+                        LaborItem.EstTime = .Rows(i).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_EstTime).Value
                         ' A quantity of 0 is sent as 1. VB also treats an empty (Nothing) cell as
                         ' equal to 0 here.
-                        If .Rows(i).Cells(1).Value = 0 Then
+                        If .Rows(i).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Qty).Value = 0 Then
                             LaborItem.Qty = 1
                         Else
-                            LaborItem.Qty = .Rows(i).Cells(1).Value
+                            LaborItem.Qty = .Rows(i).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Qty).Value
                         End If
                         ' Id is the grid row index, so ids skip unchecked rows. If rows 0 and 3
                         ' are checked, the ids are 0 and 3.
@@ -217,7 +217,7 @@ Partial Public Class InteropUserControl
                         'Thought there was a problem but its just plain stupid return value of .Checked
                         'when one changes a selected node from checked to unchecked then the actual click
                         'event occurs and deselects the list. So set check = False now.
-                        .Rows(i).Cells(0).Value = False
+                        .Rows(i).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Select).Value = False
                     End If
                 End With
             Next

@@ -21,8 +21,8 @@ Partial Public Class InteropUserControl
         Try
             If LabOp Is Nothing Then
                 GrdRow = grdLab.Rows.Add
-                grdLab.Rows(GrdRow).Cells(2).Value = "No Labour Found"
-                grdLab.Rows(GrdRow).Cells(0).ReadOnly = True
+                grdLab.Rows(GrdRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).Value = "No Labour Found"
+                grdLab.Rows(GrdRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Select).ReadOnly = True
                 Exit Sub
             Else
                 GrdRow = grdLab.Rows.Add
@@ -58,32 +58,32 @@ Partial Public Class InteropUserControl
                         End If
                     End If
                 Next
-                grdLab.Rows(GrdRow).Cells(2).Value = sLabDesc
+                grdLab.Rows(GrdRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).Value = sLabDesc
             Else
-                grdLab.Rows(GrdRow).Cells(2).Value = sLabDesc
+                grdLab.Rows(GrdRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).Value = sLabDesc
             End If
 
 
             ' Wrapping lets multi-line note text show in full. It is set on the column every time
             ' a row is added.
-            grdLab.Columns(2).DefaultCellStyle.WrapMode = DataGridViewTriState.True
+            grdLab.Columns(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).DefaultCellStyle.WrapMode = DataGridViewTriState.True
 
-            grdLab.Rows(GrdRow).Cells(2).Tag = sLabDesc 'This is so Labour is carried into PV
+            grdLab.Rows(GrdRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_LabOp).Tag = sLabDesc 'This is so Labour is carried into PV
 
             'Skill
-            grdLab.Rows(GrdRow).Cells(3).Value = LabOp.skill
+            grdLab.Rows(GrdRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Skill).Value = LabOp.skill
             ' The Tag keeps the skill as received, apart from the displayed cell value.
-            grdLab.Rows(GrdRow).Cells(3).Tag = LabOp.skill
+            grdLab.Rows(GrdRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Skill).Tag = LabOp.skill
 
             'Labor Amount
-            grdLab.Rows(GrdRow).Cells(4).Value = LabOp.labor
-            grdLab.Rows(GrdRow).Cells(4).Tag = LabOp.labor
+            grdLab.Rows(GrdRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_EstTime).Value = LabOp.labor
+            grdLab.Rows(GrdRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_EstTime).Tag = LabOp.labor
 
             'Labor Quantity
-            grdLab.Rows(GrdRow).Cells(1).Value = "1"
+            grdLab.Rows(GrdRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_Qty).Value = "1"
 
             'Mark-up
-            grdLab.Rows(GrdRow).Cells(5).Value = ""
+            grdLab.Rows(GrdRow).Cells(eGrdLaborViewColumns.eGrdLaborViewColumns_SalesClass).Value = ""
 
             ' The row's Tag holds the parent labour description so the row stays linked to its
             ' parent item.
@@ -358,21 +358,21 @@ Partial Public Class InteropUserControl
         Try
             If oDItem.link Is Nothing Then
                 GrdRow = grdVehInfo.Rows.Add
-                grdVehInfo.Rows(GrdRow).Cells(0).Style.Font = New System.Drawing.Font("Arial", 9, FontStyle.Regular)
-                grdVehInfo.Rows(GrdRow).Cells(0).ReadOnly = True
+                grdVehInfo.Rows(GrdRow).Cells(eGrdVehInfo.eGrdVehInfo_Desc).Style.Font = New System.Drawing.Font("Arial", 9, FontStyle.Regular)
+                grdVehInfo.Rows(GrdRow).Cells(eGrdVehInfo.eGrdVehInfo_Desc).ReadOnly = True
             Else
                 GrdRow = grdVehInfo.Rows.Add
-                grdVehInfo.Rows(GrdRow).Cells(0).Value = GetIdFromUrl(oDItem.link.uri.ToString, "&")
-                grdVehInfo.Rows(GrdRow).Cells(0).Tag = oDItem.link
-                grdVehInfo.Rows(GrdRow).Cells(0).Style.ForeColor = Color.Blue
-                grdVehInfo.Rows(GrdRow).Cells(0).Style.Font = New System.Drawing.Font("Arial", 10, FontStyle.Underline)
+                grdVehInfo.Rows(GrdRow).Cells(eGrdVehInfo.eGrdVehInfo_Desc).Value = GetIdFromUrl(oDItem.link.uri.ToString, "&")
+                grdVehInfo.Rows(GrdRow).Cells(eGrdVehInfo.eGrdVehInfo_Desc).Tag = oDItem.link
+                grdVehInfo.Rows(GrdRow).Cells(eGrdVehInfo.eGrdVehInfo_Desc).Style.ForeColor = Color.Blue
+                grdVehInfo.Rows(GrdRow).Cells(eGrdVehInfo.eGrdVehInfo_Desc).Style.Font = New System.Drawing.Font("Arial", 10, FontStyle.Underline)
                 grdVehInfo.Rows(GrdRow).Tag = oDiagramItem 'Pass in the original reference
             End If
 
-            grdVehInfo.Rows(GrdRow).Cells(1).Style.Font = New System.Drawing.Font("Arial", 9, FontStyle.Regular)
+            grdVehInfo.Rows(GrdRow).Cells(eGrdVehInfo.eGrdVehInfo_Note).Style.Font = New System.Drawing.Font("Arial", 9, FontStyle.Regular)
             ' With no notes, the cell gets a fixed message and the method returns here.
             If oDItem.note Is Nothing Then
-                grdVehInfo.Rows(GrdRow).Cells(1).Value = "No Notes Available From Manufacturer"
+                grdVehInfo.Rows(GrdRow).Cells(eGrdVehInfo.eGrdVehInfo_Note).Value = "No Notes Available From Manufacturer"
                 Exit Sub
             Else
                 For i As Integer = 0 To oDItem.note.Length - 1
@@ -382,10 +382,10 @@ Partial Public Class InteropUserControl
 
             ' Notes are added after any text already in the cell, separated by a line break.
             If sLabelDesc <> String.Empty Then
-                If VB.Trim$(grdVehInfo.Rows(GrdRow).Cells(1).Value) = String.Empty Then
-                    grdVehInfo.Rows(GrdRow).Cells(1).Value = sLabelDesc
+                If VB.Trim$(grdVehInfo.Rows(GrdRow).Cells(eGrdVehInfo.eGrdVehInfo_Note).Value) = String.Empty Then
+                    grdVehInfo.Rows(GrdRow).Cells(eGrdVehInfo.eGrdVehInfo_Note).Value = sLabelDesc
                 Else
-                    grdVehInfo.Rows(GrdRow).Cells(1).Value = grdVehInfo.Rows(GrdRow).Cells(1).Value & vbCrLf & sLabelDesc
+                    grdVehInfo.Rows(GrdRow).Cells(eGrdVehInfo.eGrdVehInfo_Note).Value = grdVehInfo.Rows(GrdRow).Cells(eGrdVehInfo.eGrdVehInfo_Note).Value & vbCrLf & sLabelDesc
                 End If
 
             End If
