@@ -243,7 +243,7 @@ Partial Public Class InteropUserControl
                 RemoveNodeCheckbox(PassNode.Nodes.Add("Type and Position: " & Trim(ItemDescription & " " & ItemPosition)))
                 ' This setting decides expansion both for the part node and for each alternate
                 ' node below.
-                If UseideBarResultTreeView = eCQSB_TVW_RESULTS.eCQSB_TVW_RESULTS_EXP Then
+                If UseSideBarResultTreeView = eCQSB_TVW_RESULTS.eCQSB_TVW_RESULTS_EXP Then
                     PassNode.Expand()
                 Else
                     PassNode.Collapse()
@@ -293,7 +293,7 @@ Partial Public Class InteropUserControl
                             ''Add list and price change
                             RemoveNodeCheckbox(oAlternatePartItem.Nodes.Add("Cost: " & oAltpartitem.Cost))
                             RemoveNodeCheckbox(oAlternatePartItem.Nodes.Add("List: " & oAltpartitem.ListPrice))
-                            If UseideBarResultTreeView = eCQSB_TVW_RESULTS.eCQSB_TVW_RESULTS_EXP Then 'Expand
+                            If UseSideBarResultTreeView = eCQSB_TVW_RESULTS.eCQSB_TVW_RESULTS_EXP Then 'Expand
                                 oAlternatePartItem.Expand()
                             Else
                                 oAlternatePartItem.Collapse()

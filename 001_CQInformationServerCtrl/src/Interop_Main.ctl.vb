@@ -170,7 +170,7 @@ Partial Public Class InteropUserControl
         '.................. version number
         Me._Version = My.Application.Info.Version.ToString
         '.................. UseSideBarResultTreeView
-        UseideBarResultTreeView = eCQSB_TVW_RESULTS.eCQSB_TVW_RESULTS_EXP
+        UseSideBarResultTreeView = eCQSB_TVW_RESULTS.eCQSB_TVW_RESULTS_EXP
         ' The option checkboxes start from the saved user settings.
         chkShowAICols.Checked = My.Settings.DISPLAYAICOLS
         chkShowCQPricing.Checked = My.Settings.DISPLAYCQPRICING

@@ -17,7 +17,7 @@ Module Main
     ''' The setter changes the setting in memory only. It is written to disk only when
     ''' ChangeAndPersistSettings runs.
     ''' </summary>
-    Public Property UseideBarResultTreeView() As eCQSB_TVW_RESULTS
+    Public Property UseSideBarResultTreeView() As eCQSB_TVW_RESULTS
         Get
             ' CType does not check the stored value, so a value other than 0 or 1 comes back as an
             ' undefined member.

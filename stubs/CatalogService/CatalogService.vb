@@ -30,7 +30,7 @@ Module CatalogService
 
     Private Cat As XElement
     Private Base As String
-    Private Orders As Integer
+    Private OrderCount As Integer
 
     ' The members of WLVEH.Description in the order the proxy declares them.
     Private ReadOnly DescOrder As String() = Words("year make model submodel region bedLength bedType bodyNumDoors bodyType driveType mfrBodyCode wheelBase frontBrakeType rearBrakeType brakeSystem brakeABS frontSpringType rearSpringType steeringType steeringSystem engineDesignation engineVIN valves engineBase fuelDeliveryType fuelDeliverySubType fuelSystemControlType fuelSystemDesign aspiration cylinderHeadType fuelType ignitionSystemType engineMfr engineVersion transmissionType transmissionNumSpeeds transmissionControlType transmissionMfrCode transmissionMfr transmissionElecControlled")
@@ -219,7 +219,7 @@ Module CatalogService
                                                             Select <os:return><%= PartContent(p, store, False) %></os:return> %></os:getPriceAvailabilityResponse>
             Case "order"
                 Dim store As String = op.<os:store>.Value
-                Dim number As String = Date.Now.ToString("yyMMdd") & "-" & Interlocked.Increment(Orders).ToString("0000")
+                Dim number As String = Date.Now.ToString("yyMMdd") & "-" & Interlocked.Increment(OrderCount).ToString("0000")
                 Return <os:orderResponse>
                            <os:return><ot:type>confirmation</ot:type><ot:number><%= number %></ot:number></os:return>
                            <os:memo><%= op.<os:memo>.Value %></os:memo>
