@@ -101,8 +101,6 @@ Partial Public Class InteropUserControl
     'Created On(dd/mm/yyyy)  : 09/04/2007
     '******************************************************************************
     Public Sub CloseProgress()
-        Dim [oF] As Form
-        [oF] = Form.ActiveForm
         Try
             ' Closes whatever form oFrm currently refers to, and ShowPartDetail reassigns that
             ' field. If oFrm is Nothing, the exception is caught and the field stays Nothing.

@@ -37,8 +37,7 @@ Partial Public Class InteropUserControl
             oOrderS.SetClientCredential(UT1)
             oOrderS.SetPolicy(oPolicy)
 
-            Dim grd As DataGridView = grdOrder
-            With grd
+            With grdOrder
                 For Counter = 0 To (.Rows.Count - 1)
                     ' Column 0 is the check box. Only checked rows are considered.
                     If (.Rows(Counter).Cells(eGrdPartViewColumns.GrdPartViewColumns_Select).Value = True) Then

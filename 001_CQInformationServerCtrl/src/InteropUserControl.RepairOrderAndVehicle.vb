@@ -11,7 +11,6 @@ Partial Public Class InteropUserControl
         Dim z As Integer = 0
         Dim SP As Decimal = 0
         Dim nPartItem As PartInvItem
-        Dim tmpNote As String
         Dim L As Integer = -1
 
         Dim oPartItems As PartsItemsSet
@@ -62,8 +61,7 @@ Partial Public Class InteropUserControl
                                                   TryCast(.Rows(i).Tag, PartInvItem).ItemPosition
                         End If
                         ' Pipe characters are removed from the note before it is sent.
-                        tmpNote = Replace(TryCast(.Rows(i).Tag, PartInvItem).Note, "|", "")
-                        nPartItem.Note = tmpNote
+                        nPartItem.Note = Replace(TryCast(.Rows(i).Tag, PartInvItem).Note, "|", "")
                         nPartItem.ItemPosition = TryCast(.Rows(i).Tag, PartInvItem).ItemPosition
                         nPartItem.ItemDescription = TryCast(.Rows(i).Tag, PartInvItem).ItemDescription
                         'I need to provide some flexibilty since some may want to modify the line to suit their needs

@@ -764,7 +764,7 @@ Partial Public Class InteropUserControl
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
 
 
-        Me.InitClientCredential("demo_user", "YOUR_PASSWORD", "", "", 2, "")
+        Me.InitClientCredential("demo_user", "YOUR_PASSWORD", "", "", eRegion.eRegion_CAN, "")
 
     End Sub
 

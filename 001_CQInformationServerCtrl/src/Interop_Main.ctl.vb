@@ -202,7 +202,7 @@ Partial Public Class InteropUserControl
             ' window was clicked.
             If m.Msg = &H210 Then
                 '.................. WM_PARENTNOTIFY
-                If ((CType(m.WParam, IntPtr).ToInt32) = 513) OrElse ((CType(m.WParam, IntPtr).ToInt32) = 516) Then
+                If ((m.WParam.ToInt32) = 513) OrElse ((m.WParam.ToInt32) = 516) Then
                     ' Enter is raised only when focus is not already inside the control, so
                     ' clicking between child controls does not raise it again.
                     If Me.ContainsFocus = False Then OnEnter(New System.EventArgs)

@@ -5,8 +5,8 @@ Imports System.Xml.Serialization
 Namespace WLCAT
     
     ''' <summary>
-    ''' Proxy for the category service, in the same shape as the other proxies: each operation
-    ''' comes as a blocking call, Begin/End, and *Async with a Completed event.
+    ''' Proxy for the category service: each operation comes as a blocking call and as *Async
+    ''' with a Completed event.
     ''' </summary>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42"),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
